@@ -4,7 +4,6 @@ Imports MySql.Data.MySqlClient
 Imports SeleccionPersonal.ConsultasCaptador
 Imports SeleccionPersonal.Crear_pdf
 Imports SeleccionPersonal.Alta
-Imports System.Data.SqlClient.SqlDataReader
 Imports SeleccionPersonal.Enviar_email
 
 Partial Public Class Alta

@@ -16,15 +16,17 @@ Public Class Conexion
     Public Sub New()
         entorno = New Entorno_form
         conexion = New MySqlConnection
+        ' The server's address comes from SELECCIONPERSONAL_SERVIDOR when it is set.
+        Dim servidor As String = If(Environment.GetEnvironmentVariable("SELECCIONPERSONAL_SERVIDOR"), "203.0.113.10")
 
         ' Only the value 1 selects pre-production. Any other value connects to production.
         If Entorno_form.entorno = 1 Then
             conexion.ConnectionString =
-                "server=203.0.113.10;port=43306;database=intranet;user id=app_user;password=<DB_PASSWORD>;SslMode = Required;UseCompression=True;Allow User Variables=True"
+                "server=" & servidor & ";port=43306;database=intranet;user id=app_user;password=<DB_PASSWORD>;SslMode = Required;UseCompression=True;Allow User Variables=True"
             db = "Preproduccion"
         Else
             conexion.ConnectionString =
-                "server=203.0.113.10;port=23306;database=intranet;user id=app_user;password=<DB_PASSWORD>;SslMode = Required;UseCompression=True;Allow User Variables=True"
+                "server=" & servidor & ";port=23306;database=intranet;user id=app_user;password=<DB_PASSWORD>;SslMode = Required;UseCompression=True;Allow User Variables=True"
             db = "Produccion"
         End If
 

@@ -1,0 +1,36 @@
+Imports ClosedXML.Excel
+
+''' <summary>
+''' The spreadsheets of the requests.
+''' </summary>
+Public Class ArchivosExcel
+
+    Dim id_asunto_ As Integer
+    Dim _auth_id As String
+    Dim id_cliente_ As Integer
+
+    Public Sub New(id_asunto As Integer, auth_id As String, id_cliente As Integer)
+        id_asunto_ = id_asunto
+        _auth_id = auth_id
+        id_cliente_ = id_cliente
+    End Sub
+
+    ''' <summary>
+    ''' Writes ruta &amp; nombre &amp; ".xlsx": the header values of datos (centre, CCC, centre id), then the rows
+    ''' of ds.Tables(0) under their column names. Throws when it can't be written.
+    ''' </summary>
+    Public Sub excel_altas(ruta As String, nombre As String, ds As DataSet, datos As Hashtable)
+        Using libro As New XLWorkbook()
+            Dim hoja As IXLWorksheet = libro.Worksheets.Add("Altas")
+            Dim fila As Integer = 1
+            For Each campo In {"delegacion", "ccc", "id_centro_cotizacion"}
+                hoja.Cell(fila, 1).Value = campo
+                hoja.Cell(fila, 2).SetValue(CStr(datos(campo)))
+                fila += 1
+            Next
+            hoja.Cell(fila + 1, 1).InsertTable(ds.Tables(0))
+            libro.SaveAs(ruta & nombre & ".xlsx")
+        End Using
+    End Sub
+
+End Class

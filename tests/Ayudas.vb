@@ -1,0 +1,150 @@
+Imports System.Reflection
+Imports System.Collections
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Helpers of the tests: the database reset, the screen's thread and the program's start.
+''' </summary>
+Friend Module Ayudas
+
+    ''' <summary>
+    ''' The pickup folder of the e-mails (tests' App.config).
+    ''' </summary>
+    Public Const correo As String = "/tmp/seleccionpersonal-correo"
+
+    ''' <summary>
+    ''' Loads sql/intranet.sql and tests/datos.sql into a new, empty database intranet, and empties the mail folder.
+    ''' </summary>
+    Sub reiniciar_bd()
+        If Environment.GetEnvironmentVariable("SELECCIONPERSONAL_SERVIDOR") Is Nothing Then
+            Environment.SetEnvironmentVariable("SELECCIONPERSONAL_SERVIDOR", "127.0.0.1")
+        End If
+        Dim carpeta As String = AppDomain.CurrentDomain.BaseDirectory
+        Dim cnx As New Conexion
+        cnx.manipuladorDatos("DROP DATABASE intranet; CREATE DATABASE intranet CHARACTER SET utf8mb4; USE intranet; " &
+                             File.ReadAllText(Path.Combine(carpeta, "intranet.sql")) & File.ReadAllText(Path.Combine(carpeta, "datos.sql")))
+        cnx.cerrarConexion()
+        If Directory.Exists(correo) Then Directory.Delete(correo, True)
+        Directory.CreateDirectory(correo)
+    End Sub
+
+    ReadOnly pendientes As New Concurrent.BlockingCollection(Of Action)
+    Dim hilo As Thread
+
+    ''' <summary>
+    ''' Runs accion on the one thread that plays the program's UI thread in every test (WinForms under Mono
+    ''' marshals to the first thread that made a control), then closes the forms it left open.
+    ''' </summary>
+    Sub en_pantalla(accion As Action)
+        If hilo Is Nothing Then
+            hilo = New Thread(Sub()
+                                  For Each pendiente In pendientes.GetConsumingEnumerable()
+                                      pendiente()
+                                  Next
+                              End Sub) With {.IsBackground = True}
+            hilo.SetApartmentState(ApartmentState.STA)
+            hilo.Start()
+        End If
+        Dim fallo As Exception = Nothing
+        Using hecho As New ManualResetEventSlim
+            pendientes.Add(Sub()
+                               Try
+                                   accion()
+                               Catch ex As Exception
+                                   fallo = ex
+                               Finally
+                                   For Each ventana In Application.OpenForms.Cast(Of Form).ToList
+                                       ventana.Dispose()
+                                   Next
+                                   hecho.Set()
+                               End Try
+                           End Sub)
+            hecho.Wait()
+        End Using
+        If fallo IsNot Nothing Then Throw New Exception(fallo.ToString, fallo)
+    End Sub
+
+    ''' <summary>
+    ''' Lets the screen work until condicion holds; fails after 30 seconds.
+    ''' </summary>
+    Sub esperar(condicion As Func(Of Boolean))
+        Dim limite As Date = Now.AddSeconds(30)
+        While Not condicion()
+            If Now > limite Then Throw New TimeoutException("La pantalla no llegó al estado esperado")
+            Application.DoEvents()
+            Thread.Sleep(20)
+        End While
+    End Sub
+
+    Function abierto(Of T As Form)() As T
+        Return Application.OpenForms.OfType(Of T).LastOrDefault
+    End Function
+
+    ''' <summary>
+    ''' Opens the main window for the employee cod as Sub Main does and clicks its button boton.
+    ''' </summary>
+    Sub pulsar_en_principal(cod As Integer, boton As String)
+        Dim principal As New SeleccionPersonal(0, cod, 0, New Panel_Inicio().recuperar_permisos_cptcn(cod))
+        principal.Show()
+        CType(principal.Controls.Find(boton, True)(0), Button).PerformClick()
+    End Sub
+
+    ''' <summary>
+    ''' The Altas screen of the employee cod, opened from the main window, with its lists loaded.
+    ''' </summary>
+    Function abrir_alta(cod As Integer) As Alta
+        pulsar_en_principal(cod, "bt_altas")
+        Dim alta As Alta = abierto(Of Alta)()
+        esperar(Function() alta.todosEmpleados IsNot Nothing AndAlso Not alta.BackgroundWorker_empleados.IsBusy)
+        Return alta
+    End Function
+
+    Function campo(Of T)(objeto As Object, nombre As String) As T
+        Return objeto.GetType.GetField(nombre, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(objeto)
+    End Function
+
+End Module
+
+''' <summary>
+''' Answers the message boxes (with the queued answers, else OK) and file dialogs (with fichero) that open on
+''' this thread while it lives, and keeps the texts of the message boxes.
+''' </summary>
+Friend Class Avisos
+    Implements IDisposable
+
+    Public ReadOnly textos As New List(Of String)
+    Public fichero As String
+    ReadOnly respuestas As New Queue(Of DialogResult)
+    ReadOnly atendidos As New HashSet(Of Form)
+    WithEvents reloj As New Windows.Forms.Timer With {.Interval = 50}
+
+    Sub New(ParamArray respuestas() As DialogResult)
+        For Each respuesta In respuestas
+            Me.respuestas.Enqueue(respuesta)
+        Next
+        reloj.Start()
+    End Sub
+
+    Private Sub reloj_Tick(sender As Object, e As EventArgs) Handles reloj.Tick
+        For Each dialogo In Application.OpenForms.Cast(Of Form).ToList
+            If atendidos.Contains(dialogo) Then Continue For
+            Select Case dialogo.GetType.Name
+                Case "MessageBoxForm"
+                    atendidos.Add(dialogo)
+                    textos.Add(campo(Of String)(dialogo, "msgbox_text"))
+                    dialogo.DialogResult = If(respuestas.Count > 0, respuestas.Dequeue(), DialogResult.OK)
+                Case "DialogForm"
+                    atendidos.Add(dialogo)
+                    campo(Of FileDialog)(dialogo, "owner").FileName = fichero
+                    dialogo.DialogResult = DialogResult.OK
+            End Select
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        reloj.Dispose()
+    End Sub
+
+End Class
