@@ -23,7 +23,7 @@ Public Class Autorizacion_direccion
             panel.Controls.Add(b)
         Next
         Dim bt_ver As New Button With {.Text = "Ver solicitud", .Name = "bt_ver_solicitud", .AutoSize = True}
-        AddHandler bt_ver.Click, Sub() Process.Start(_ruta_excel)
+        AddHandler bt_ver.Click, Sub() Enviar_email.abrir_con_visor(_ruta_excel)
         Dim bt_cerrar As New Button With {.Text = "Cerrar", .Name = "bt_cerrar", .AutoSize = True}
         AddHandler bt_cerrar.Click, Sub() Close()
         panel.Controls.Add(bt_ver)

@@ -138,9 +138,21 @@ Public Class Enviar_email
         End If
         Dim ruta As String = Path.Combine(Path.GetTempPath(), subido.Rows(0)("nombre_fichero").ToString)
         File.WriteAllBytes(ruta, subido.Rows(0)("fichero"))
-        Process.Start(ruta)
+        abrir_con_visor(ruta)
         Return True
     End Function
+
+    ''' <summary>
+    ''' Opens the file with the system's viewer; under Mono on Linux, whose shell execute opens no documents,
+    ''' through xdg-open.
+    ''' </summary>
+    Friend Shared Sub abrir_con_visor(ruta As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Process.Start("xdg-open", """" & ruta & """")
+        Else
+            Process.Start(ruta)
+        End If
+    End Sub
 
     ''' <summary>
     ''' Colours each document button by the state of that file type for the shown employee: green attached,
