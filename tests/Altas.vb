@@ -30,4 +30,222 @@ Public Class Altas
                     End Sub)
     End Sub
 
+    Shared Function bd() As ConsultasCaptador
+        Return New ConsultasCaptador(0, "100", 0)
+    End Function
+
+    ''' <summary>
+    ''' Picks the centre and creates a request from the screen, answering its two messages.
+    ''' </summary>
+    Shared Sub nueva_solicitud(alta As Alta, centro As String)
+        elegir(alta.tb_centro_cotizacion, alta.lbx_centro_cotizacion, centro)
+        Using New Avisos
+            alta.bt_nueva_solicitud.PerformClick()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Picks an employee with a code and fills the hire data with the position posicion.
+    ''' </summary>
+    Shared Sub preparar_empleado(alta As Alta, empleado As String, puesto As String)
+        elegir(alta.tb_buscar_empleado, alta.lbx_buscar_empleado, empleado)
+        alta.bt_seleccionar_empleado.PerformClick()
+        elegir(alta.tb_puestos, alta.lbx_puestos, puesto)
+        alta.dtp_f_alta.Value = New Date(2027, 1, 10)
+        alta.tb_gc.Text = "10"
+        alta.tb_tc.Text = "401"
+    End Sub
+
+    <Fact>
+    Sub A2_el_centro_elegido_de_la_lista_rellena_ccc_e_id()
+        en_pantalla(Sub()
+                        Dim alta = abrir_alta(100)
+                        alta.tb_centro_cotizacion.Text = "sur"
+                        Assert.Equal({"(2) Centro Sur"}, alta.lbx_centro_cotizacion.Items.Cast(Of String))
+                        Assert.True(alta.lbx_centro_cotizacion.Visible)
+                        elegir(alta.tb_centro_cotizacion, alta.lbx_centro_cotizacion, "sur")
+                        Assert.Equal("(2) Centro Sur", alta.tb_centro_cotizacion.Text)
+                        Assert.Equal("41222222222", alta.tb_ccc.Text)
+                        Assert.Equal("2", alta.tb_id_centro_cotizacion.Text)
+                        Assert.False(alta.lbx_centro_cotizacion.Visible)
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Sub A3_nueva_solicitud_con_centro_crea_solicitud_estado_1_y_revision_0()
+        en_pantalla(Sub()
+                        Dim alta = abrir_alta(200)
+                        nueva_solicitud(alta, "sur")
+                        Assert.Equal("Pendiente", alta.tb_estado.Text)
+                        Assert.Equal(1, CInt(alta.tb_estado.Tag))
+                        Assert.Equal(Format(1, "00000") & "-" & Year(Now) & " Rev 0", alta.tb_codigo.Text)
+                        Assert.Equal(1, alta.dtg_solicitudes.Rows.Count)
+                        Assert.True(alta.bt_añadir_empleado.Enabled)
+                    End Sub)
+        Dim solicitud = bd().consulta_datatable("SELECT s.id_centro_cotizacion, s.id_delegacion, s.tipo, e.id_tipodeestado, r.revision FROM cptcn_altasbajas_solicitud s JOIN cptcn_altasbajas_solicitud_estados e ON e.id_solicitud_altabaja = s.id_solicitud_altabaja JOIN cptcn_altasbajas_solicitud_revisiones r ON r.id_solicitud_altabaja = s.id_solicitud_altabaja").Rows
+        Assert.Equal(1, solicitud.Count)
+        Assert.Equal({2, 2}, {solicitud(0)("id_centro_cotizacion"), solicitud(0)("id_delegacion")})
+        Assert.Equal({1, 0}, {solicitud(0)("id_tipodeestado"), solicitud(0)("revision")})
+    End Sub
+
+    <Fact>
+    Sub A3_sin_centro_no_crea_nada_y_avisa()
+        en_pantalla(Sub()
+                        Dim alta = abrir_alta(200)
+                        Using avisos As New Avisos
+                            alta.bt_nueva_solicitud.PerformClick()
+                            Assert.Equal("No ha introducido centro de cotizacion. Proceso cancelado", avisos.textos.Last)
+                        End Using
+                    End Sub)
+        Assert.Equal("0", bd().consulta_string("SELECT COUNT(*) as n FROM cptcn_altasbajas_solicitud", "n"))
+    End Sub
+
+    <Fact>
+    Sub A4_recuperar_solicitud_trae_cabecera_estado_centro_empleados_y_copias()
+        en_pantalla(Sub()
+                        Dim alta = abrir_alta(100)
+                        nueva_solicitud(alta, "norte")
+                        preparar_empleado(alta, "obrera", "peón")
+                        Using New Avisos
+                            alta.bt_añadir_empleado.PerformClick()
+                        End Using
+                        alta.tb_concopia.Text = "copia@example.com"
+                        alta.bt_anadir_concopia.PerformClick()
+                        nueva_solicitud(alta, "sur")
+                        Assert.Equal(0, alta.dtg_empleados.Rows.Count)
+
+                        Dim fila = alta.dtg_solicitudes.Rows.Cast(Of DataGridViewRow).First(Function(f) f.Cells("id").Value = 1).Index
+                        doble_clic(alta.dtg_solicitudes, fila)
+                        Assert.Equal(Format(1, "00000") & "-" & Year(Now) & " Rev 0", alta.tb_codigo.Text)
+                        Assert.Equal(1, CInt(alta.tb_codigo.Tag))
+                        Assert.Equal("Pendiente", alta.tb_estado.Text)
+                        Assert.Equal("GESTORA CENTRAL, ANA", alta.tb_empleado.Text)
+                        Assert.Equal("(1) Centro Norte", alta.tb_centro_cotizacion.Text)
+                        Assert.Equal("1", alta.tb_id_centro_cotizacion.Text)
+                        Assert.Equal("28111111111", alta.tb_ccc.Text)
+                        Assert.Equal("000301", alta.dtg_empleados.Rows(0).Cells("cod_empleado").Value)
+                        Assert.Equal({"copia@example.com"}, campo(Of List(Of String))(alta, "list_cc"))
+                        Assert.True(alta.bt_añadir_empleado.Enabled)
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Sub A5_empleado_con_codigo_rellena_y_bloquea_sus_datos_y_A6_sin_codigo_los_desbloquea()
+        en_pantalla(Sub()
+                        Dim alta = abrir_alta(100)
+                        elegir(alta.tb_buscar_empleado, alta.lbx_buscar_empleado, "obrero dos")
+                        alta.bt_seleccionar_empleado.PerformClick()
+                        Assert.Equal({"000302", "OBRERO DOS, PEDRO", "30200000D", "280000000302"},
+                                     {alta.tb_codigo_empleado.Text, alta.tb_nombre_empleado.Text, alta.tb_nif.Text, alta.tb_naf.Text})
+                        Assert.Equal(New Date(1991, 4, 4), alta.dtp_f_nacimiento.Value.Date)
+                        Assert.Equal(12, campo(Of Integer)(alta, "categoria_doraemon"))
+                        Assert.False(alta.tb_nombre_empleado.Enabled Or alta.tb_nif.Enabled Or alta.tb_naf.Enabled Or alta.dtp_f_nacimiento.Enabled)
+
+                        alta.bt_empleado_sin_codigo.PerformClick()
+                        Assert.Equal("", alta.tb_codigo_empleado.Text & alta.tb_nombre_empleado.Text & alta.tb_nif.Text)
+                        Assert.True(alta.tb_nombre_empleado.Enabled And alta.tb_nif.Enabled And alta.tb_naf.Enabled And alta.ck_nuevo_NAF.Enabled)
+                        Assert.Equal(-1, campo(Of Integer)(alta, "categoria_doraemon"))
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Sub A7_anadir_empleado_guarda_la_fila_en_la_solicitud()
+        en_pantalla(Sub()
+                        Dim alta = abrir_alta(200)
+                        nueva_solicitud(alta, "sur")
+                        preparar_empleado(alta, "obrera", "peón")
+                        Using avisos As New Avisos
+                            alta.bt_añadir_empleado.PerformClick()
+                            Assert.Equal({"Se ha añadido un empleado a la solicitud de alta"}, avisos.textos)
+                        End Using
+                        Assert.Equal(1, alta.dtg_empleados.Rows.Count)
+                        Assert.Equal("", alta.tb_codigo_empleado.Text)
+                    End Sub)
+        Dim fila = bd().consulta_datatable("SELECT * FROM cptcn_altasbajas_solicitud_datos").Rows(0)
+        Assert.Equal({"1", "1", "301", "", "7", "Peón (007)", "10", "401", "2027-01-10"},
+                     {fila("id_solicitud_altabaja").ToString, fila("id_revision_solicitud_altabaja").ToString, fila("cod_empleado").ToString,
+                      fila("nif").ToString, fila("id_puesto").ToString, fila("categoria").ToString, fila("grupo_cotizacion").ToString,
+                      fila("tipo_contrato").ToString, CDate(fila("f_alta_baja")).ToString("yyyy-MM-dd")})
+    End Sub
+
+    <Fact>
+    Sub A8_editar_una_fila_la_guarda_como_nueva_version()
+        en_pantalla(Sub()
+                        Dim alta = abrir_alta(200)
+                        nueva_solicitud(alta, "sur")
+                        preparar_empleado(alta, "obrera", "peón")
+                        Using New Avisos
+                            alta.bt_añadir_empleado.PerformClick()
+                        End Using
+                        doble_clic(alta.dtg_empleados, 0)
+                        Assert.Equal("000301", alta.tb_codigo_empleado.Text)
+                        Assert.Equal("401", alta.tb_tc.Text)
+                        Assert.Equal({"(007) Peón {Obra, General, B}"}, alta.lbx_puestos.Items.Cast(Of String))
+                        elegir(alta.tb_puestos, alta.lbx_puestos, "007")
+                        alta.tb_tc.Text = "502"
+                        alta.dtg_empleados.Rows(0).Selected = True
+                        Using avisos As New Avisos
+                            alta.bt_actualizar_empleado.PerformClick()
+                            Assert.Equal({"Se ha modificado el empleado indicado"}, avisos.textos)
+                        End Using
+                        Assert.Equal(1, alta.dtg_empleados.Rows.Count)
+                        Assert.Equal("502", alta.dtg_empleados.Rows(0).Cells("TC").Value)
+                    End Sub)
+        Assert.Equal("1 401", bd().consulta_string("SELECT CONCAT(id_dato_solicitud_altabaja, ' ', tipo_contrato) as v FROM cptcn_altasbajas_solicitud_datos WHERE f_eliminar IS NOT NULL", "v"))
+        Assert.Equal("301 502", bd().consulta_string("SELECT CONCAT(cod_empleado, ' ', tipo_contrato) as v FROM cptcn_altasbajas_solicitud_datos WHERE f_eliminar IS NULL", "v"))
+    End Sub
+
+    <Fact>
+    Sub A9_quitar_una_fila_tras_confirmar()
+        en_pantalla(Sub()
+                        Dim alta = abrir_alta(200)
+                        nueva_solicitud(alta, "sur")
+                        For Each empleado In {"obrera", "obrero"}
+                            preparar_empleado(alta, empleado, If(empleado = "obrera", "peón", "albañil"))
+                            Using New Avisos
+                                alta.bt_añadir_empleado.PerformClick()
+                            End Using
+                        Next
+                        alta.dtg_empleados.ClearSelection()
+                        alta.dtg_empleados.Rows(1).Selected = True
+                        Using avisos As New Avisos(DialogResult.Yes)
+                            alta.bt_eliminar_empleado.PerformClick()
+                            Assert.Equal("Se ha eliminado el empleado indicado", avisos.textos.Last)
+                        End Using
+                        Assert.Equal(1, alta.dtg_empleados.Rows.Count)
+                        Assert.Equal("000302", alta.dtg_empleados.Rows(0).Cells("cod_empleado").Value)
+                    End Sub)
+        Assert.Equal("301", bd().consulta_string("SELECT cod_empleado FROM cptcn_altasbajas_solicitud_datos WHERE f_eliminar IS NOT NULL", "cod_empleado"))
+    End Sub
+
+    <Fact>
+    Sub A10_borrar_solicitud_solo_sin_empleados_y_A11_refrescar_la_lista()
+        en_pantalla(Sub()
+                        Dim alta = abrir_alta(200)
+                        nueva_solicitud(alta, "sur")
+                        preparar_empleado(alta, "obrera", "peón")
+                        Using New Avisos
+                            alta.bt_añadir_empleado.PerformClick()
+                        End Using
+                        nueva_solicitud(alta, "norte")
+                        bd().ejecutar_update("INSERT INTO cptcn_altasbajas_solicitud (id_centro_cotizacion, tipo, e_crear, f_crear) VALUES (1, 'A', 200, Now())")
+                        alta.bt_actualizar_solicitud.PerformClick()
+                        Assert.Equal(3, alta.dtg_solicitudes.Rows.Count)
+                        For Each id In {1, 2}
+                            Using avisos As New Avisos
+                                For Each fila As DataGridViewRow In alta.dtg_solicitudes.Rows
+                                    fila.Selected = fila.Cells("id").Value = id
+                                Next
+                                alta.bt_eliminar_solicitud.PerformClick()
+                                Assert.Equal(If(id = 1, {}, {"Se ha eliminado la solicitud " & Format(2, "00000") & "-" & Year(Now)}), avisos.textos)
+                            End Using
+                        Next
+                        Assert.Equal(2, alta.dtg_solicitudes.Rows.Count)
+                        bd().ejecutar_update("INSERT INTO cptcn_altasbajas_solicitud (id_centro_cotizacion, tipo, e_crear, f_crear) VALUES (1, 'A', 200, Now())")
+                        lanzar_tick(alta.tmr_actualizar_altas)
+                        Assert.Equal(3, alta.dtg_solicitudes.Rows.Count)
+                    End Sub)
+        Assert.Equal("2", bd().consulta_string("SELECT id_solicitud_altabaja FROM cptcn_altasbajas_solicitud WHERE f_eliminar IS NOT NULL", "id_solicitud_altabaja"))
+    End Sub
+
 End Class

@@ -97,9 +97,34 @@ Friend Module Ayudas
     Function abrir_alta(cod As Integer) As Alta
         pulsar_en_principal(cod, "bt_altas")
         Dim alta As Alta = abierto(Of Alta)()
+        alta.Activate()
         esperar(Function() alta.todosEmpleados IsNot Nothing AndAlso Not alta.BackgroundWorker_empleados.IsBusy)
         Return alta
     End Function
+
+    ''' <summary>
+    ''' Raises a control's event as a user's action would, through its protected On... method.
+    ''' </summary>
+    Sub lanzar(control As Control, metodo As String, argumentos As EventArgs)
+        control.GetType.GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {argumentos.GetType}, Nothing).Invoke(control, {argumentos})
+    End Sub
+
+    ''' <summary>
+    ''' Types texto into a search box and picks the first entry of its list with Enter.
+    ''' </summary>
+    Sub elegir(tb As TextBox, lbx As ListBox, texto As String)
+        tb.Text = texto
+        lbx.SelectedIndex = 0
+        lanzar(lbx, "OnKeyUp", New KeyEventArgs(Keys.Enter))
+    End Sub
+
+    Sub doble_clic(dtg As DataGridView, fila As Integer)
+        lanzar(dtg, "OnCellDoubleClick", New DataGridViewCellEventArgs(0, fila))
+    End Sub
+
+    Sub lanzar_tick(reloj As Windows.Forms.Timer)
+        reloj.GetType.GetMethod("OnTick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(reloj, {EventArgs.Empty})
+    End Sub
 
     Function campo(Of T)(objeto As Object, nombre As String) As T
         Return objeto.GetType.GetField(nombre, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(objeto)
