@@ -531,7 +531,7 @@ Partial Public Class Alta
                     ' If no row with an accepted VB is found, nothing is updated, but the code is
                     ' still returned.
                     If id_autorizacion_solicitud_altabaja <> "" Then
-                        respuesta_consulta = cons.ejecutar_update("UPDATE cptcn_altasbajas_solicitud_autorizacion SET f_modificar = Now(), gestor_central = " & _auth_id & ", codigo_direccion = " & codigo_direccion & " WHERE id_autorizacion_solicitud_altabaja = " & id_autorizacion_solicitud_altabaja)
+                        respuesta_consulta = cons.ejecutar_update("UPDATE cptcn_altasbajas_solicitud_autorizacion SET f_modificar = Now(), gestor_central = " & _auth_id & ", codigo_direccion = '" & codigo_direccion & "' WHERE id_autorizacion_solicitud_altabaja = " & id_autorizacion_solicitud_altabaja)
                     End If
                     '------FIN: INSERTAR ACEPTADO VB EN BBDD-------
 

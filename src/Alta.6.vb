@@ -61,14 +61,14 @@ LEFT JOIN tipos_ficheros as f on f.id_tipo_fichero=u.id_tipo_fichero
 WHERE a.id_solicitud_altabaja = " & id_solicitud_altabaja & " AND a.f_eliminar IS NULL HAVING id_upload IS NOT NULL", "")
                     Dim adjuntos As String = ""
 
-                    Dim Observaciones As String = dtg_empleados.Rows(fila.Index).Cells("Observaciones").Value
+                    Dim Observaciones As String = dtg_empleados.Rows(fila.Index).Cells("Observaciones").Value & ""
                     Dim texto As String = Observaciones & " ANULACION por Empleado con cod_empleado: " & _auth_id & " en fecha y hora " & Now
-                    id_solicitud_altabaja_dato = bd.ejecutar_update("UPDATE cptcn_altasbajas_solicitud_datos SET e_anular = " & _auth_id & ", f_eliminar = Now(), observaciones = '" & texto.Replace("\", "\\").Replace("'", "''") & "' " & vbCrLf &
+                    Dim filas_anuladas As Integer = bd.ejecutar_update("UPDATE cptcn_altasbajas_solicitud_datos SET e_anular = " & _auth_id & ", f_anular = Now(), observaciones = '" & texto.Replace("\", "\\").Replace("'", "''") & "' " & vbCrLf &
                                                               "WHERE id_dato_solicitud_altabaja = " & id_solicitud_altabaja_dato)
                     Dim resultado As Long = envio_email.enviar(4, 1, id_solicitud_altabaja, -1, adjuntos, 1, list_cc)
                     If resultado = 0 Then
                         MsgBox("No se ha podido enviar la comunicación por email, puede haber un problema de servidor de correo, pongase en contacto con el departamento de desarrollo. Proceso cancelado")
-                        id_solicitud_altabaja_dato = bd.ejecutar_update("UPDATE cptcn_altasbajas_solicitud_datos SET e_anular = NULL, f_eliminar = NULL, observaciones = '" & (Observaciones & "").Replace("\", "\\").Replace("'", "''") & "' " & vbCrLf &
+                        id_solicitud_altabaja_dato = bd.ejecutar_update("UPDATE cptcn_altasbajas_solicitud_datos SET e_anular = NULL, f_anular = NULL, observaciones = '" & (Observaciones & "").Replace("\", "\\").Replace("'", "''") & "' " & vbCrLf &
                                                               "WHERE id_dato_solicitud_altabaja = " & id_solicitud_altabaja_dato)
                         Exit Sub
                     End If

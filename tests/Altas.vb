@@ -248,4 +248,62 @@ Public Class Altas
         Assert.Equal("2", bd().consulta_string("SELECT id_solicitud_altabaja FROM cptcn_altasbajas_solicitud WHERE f_eliminar IS NOT NULL", "id_solicitud_altabaja"))
     End Sub
 
+    <Fact>
+    Sub A19_copias_se_anaden_validadas_se_quitan_con_doble_clic_y_quedan_en_la_solicitud()
+        en_pantalla(Sub()
+                        Dim alta = abrir_alta(200)
+                        nueva_solicitud(alta, "sur")
+                        Using avisos As New Avisos
+                            For Each direccion In {"uno@example.com", "sin-arroba.com", "@example.com", "dos@example.com", "uno@example.com"}
+                                alta.tb_concopia.Text = direccion
+                                alta.bt_anadir_concopia.PerformClick()
+                            Next
+                            Assert.Equal({"El texto introducido no tiene el formato correcto. Proceso cancelado",
+                                          "El texto introducido no tiene el formato correcto. Proceso cancelado",
+                                          "El destinatario ya está introducido"}, avisos.textos)
+                        End Using
+                        Dim etiquetas = alta.tlp_concopia.Controls.OfType(Of Label).Where(Function(l) l.Name <> "lb_concopia").ToList
+                        Assert.Equal({"uno@example.com", "dos@example.com"}, etiquetas.Select(Function(l) l.Text))
+                        lanzar(etiquetas(0), "OnDoubleClick", EventArgs.Empty)
+                        Assert.Equal({"dos@example.com"}, alta.tlp_concopia.Controls.OfType(Of Label).Where(Function(l) l.Name <> "lb_concopia").Select(Function(l) l.Text))
+                    End Sub)
+        Assert.Equal("dos@example.com", bd().consulta_string("SELECT GROUP_CONCAT(cod_email_concopia) as v FROM cptcn_altasbajas_email_concopia WHERE f_eliminar IS NULL AND id_solicitud_altabaja = 1", "v"))
+    End Sub
+
+    <Fact>
+    Sub A21_tramitar_por_gestor_central_abre_y_cierra_el_periodo()
+        en_pantalla(Sub()
+                        Dim alta = abrir_alta(100)
+                        alta.ck_tramitar_gestor_central.Checked = True
+                        Assert.False(alta.gestionar_por_gestor_central())
+                        alta.ck_tramitar_gestor_central.Checked = False
+                        Assert.True(alta.gestionar_por_gestor_central())
+                    End Sub)
+        Dim periodo = bd().consulta_datatable("SELECT * FROM cptcn_altasbajas_tramitar_gestor_central").Rows
+        Assert.Equal(1, periodo.Count)
+        Assert.Equal({100, 100}, {periodo(0)("e_inicio"), periodo(0)("e_fin")})
+    End Sub
+
+    <Fact>
+    Sub A22_codigos_solo_cuatro_digitos_y_ayuda_de_puestos_largos()
+        en_pantalla(Sub()
+                        Dim alta = abrir_alta(100)
+                        For Each caja In {alta.tb_codigo_vb, alta.tb_codigo_autorizacion}
+                            Dim admitidas As New List(Of Char)
+                            For Each tecla In "12a3-45"
+                                Dim pulsacion As New KeyPressEventArgs(tecla)
+                                lanzar(caja, "OnKeyPress", pulsacion)
+                                If Not pulsacion.Handled Then
+                                    admitidas.Add(tecla)
+                                    caja.AppendText(tecla)
+                                End If
+                            Next
+                            Assert.Equal("1234", New String(admitidas.ToArray))
+                        Next
+                        alta.lbx_puestos.Items.Add("(007) " & New String("x"c, 300))
+                        lanzar(alta.lbx_puestos, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 5, 5, 0))
+                        Assert.Equal("(007) " & New String("x"c, 300), alta.ToolTip1.GetToolTip(alta.lbx_puestos))
+                    End Sub)
+    End Sub
+
 End Class

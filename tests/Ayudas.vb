@@ -1,4 +1,6 @@
 Imports System.Reflection
+Imports System.Text
+Imports System.Text.RegularExpressions
 Imports System.Collections
 Imports System.Threading
 
@@ -10,12 +12,12 @@ Imports System.Threading
 Friend Module Ayudas
 
     ''' <summary>
-    ''' The pickup folder of the e-mails (tests' App.config).
+    ''' Where the tests' mail server, started by .ci/pruebas, leaves each e-mail it receives (a maildir's new/).
     ''' </summary>
-    Public Const correo As String = "/tmp/seleccionpersonal-correo"
+    Public Const correo As String = "/tmp/seleccionpersonal-correo/new"
 
     ''' <summary>
-    ''' Loads sql/intranet.sql and tests/datos.sql into a new, empty database intranet, and empties the mail folder.
+    ''' Loads sql/intranet.sql and tests/datos.sql into a new, empty database intranet, and empties the mailbox.
     ''' </summary>
     Sub reiniciar_bd()
         If Environment.GetEnvironmentVariable("SELECCIONPERSONAL_SERVIDOR") Is Nothing Then
@@ -26,8 +28,9 @@ Friend Module Ayudas
         cnx.manipuladorDatos("DROP DATABASE intranet; CREATE DATABASE intranet CHARACTER SET utf8mb4; USE intranet; " &
                              File.ReadAllText(Path.Combine(carpeta, "intranet.sql")) & File.ReadAllText(Path.Combine(carpeta, "datos.sql")))
         cnx.cerrarConexion()
-        If Directory.Exists(correo) Then Directory.Delete(correo, True)
-        Directory.CreateDirectory(correo)
+        For Each mensaje In Directory.GetFiles(correo)
+            File.Delete(mensaje)
+        Next
     End Sub
 
     ReadOnly pendientes As New Concurrent.BlockingCollection(Of Action)
@@ -126,6 +129,13 @@ Friend Module Ayudas
         reloj.GetType.GetMethod("OnTick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(reloj, {EventArgs.Empty})
     End Sub
 
+    ''' <summary>
+    ''' The e-mails received so far, oldest first.
+    ''' </summary>
+    Function correos() As List(Of Correo)
+        Return Directory.GetFiles(correo).OrderBy(Function(f) File.GetLastWriteTime(f)).Select(Function(f) New Correo(File.ReadAllText(f))).ToList
+    End Function
+
     Function campo(Of T)(objeto As Object, nombre As String) As T
         Return objeto.GetType.GetField(nombre, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(objeto)
     End Function
@@ -134,13 +144,15 @@ End Module
 
 ''' <summary>
 ''' Answers the message boxes (with the queued answers, else OK) and file dialogs (with fichero) that open on
-''' this thread while it lives, and keeps the texts of the message boxes.
+''' this thread while it lives, and management's dialog (with the button direccion), and keeps the texts of the
+''' message boxes.
 ''' </summary>
 Friend Class Avisos
     Implements IDisposable
 
     Public ReadOnly textos As New List(Of String)
     Public fichero As String
+    Public direccion As String = "bt_autorizar"
     ReadOnly respuestas As New Queue(Of DialogResult)
     ReadOnly atendidos As New HashSet(Of Form)
     WithEvents reloj As New Windows.Forms.Timer With {.Interval = 50}
@@ -160,6 +172,9 @@ Friend Class Avisos
                     atendidos.Add(dialogo)
                     textos.Add(campo(Of String)(dialogo, "msgbox_text"))
                     dialogo.DialogResult = If(respuestas.Count > 0, respuestas.Dequeue(), DialogResult.OK)
+                Case "Autorizacion_direccion"
+                    atendidos.Add(dialogo)
+                    CType(dialogo.Controls.Find(direccion, True)(0), Button).PerformClick()
                 Case "DialogForm"
                     atendidos.Add(dialogo)
                     campo(Of FileDialog)(dialogo, "owner").FileName = fichero
@@ -171,5 +186,52 @@ Friend Class Avisos
     Public Sub Dispose() Implements IDisposable.Dispose
         reloj.Dispose()
     End Sub
+
+End Class
+
+''' <summary>
+''' What the tests read of an e-mail that the mail server kept: recipients, subject, text and attachment names.
+''' </summary>
+Friend Class Correo
+
+    Public para, copia, asunto, texto As String
+    Public adjuntos As New List(Of String)
+
+    Sub New(mensaje As String)
+        para = cabecera(mensaje, "To")
+        copia = cabecera(mensaje, "Cc")
+        asunto = Regex.Replace(cabecera(mensaje, "Subject"), "=\?utf-8\?Q\?(.*?)\?=", Function(m) entrecomillado(m.Groups(1).Value), RegexOptions.IgnoreCase)
+        Dim parte = Regex.Match(mensaje, "content-type: text/plain.*?content-transfer-encoding: (\S+).*?\r?\n\r?\n(.*?)(\r?\n\r?\n|$)", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+        Select Case parte.Groups(1).Value.ToLower
+            Case "base64"
+                texto = Encoding.UTF8.GetString(Convert.FromBase64String(Regex.Replace(parte.Groups(2).Value, "\s", "")))
+            Case "quoted-printable"
+                texto = entrecomillado(Regex.Replace(parte.Groups(2).Value, "=\r?\n", ""))
+            Case Else
+                texto = parte.Groups(2).Value
+        End Select
+        For Each nombre As Match In Regex.Matches(mensaje, "filename=""(.*?)""")
+            adjuntos.Add(nombre.Groups(1).Value.Replace("\\", "\"))
+        Next
+    End Sub
+
+    Shared Function cabecera(mensaje As String, nombre As String) As String
+        Return Regex.Match(mensaje, "^" & nombre & ": (.*?)\r?$", RegexOptions.Multiline).Groups(1).Value
+    End Function
+
+    Shared Function entrecomillado(texto As String) As String
+        Dim bytes As New List(Of Byte)
+        Dim i As Integer = 0
+        While i < texto.Length
+            If texto(i) = "=" Then
+                bytes.Add(Convert.ToByte(texto.Substring(i + 1, 2), 16))
+                i += 3
+            Else
+                bytes.Add(AscW(If(texto(i) = "_", " "c, texto(i))))
+                i += 1
+            End If
+        End While
+        Return Encoding.UTF8.GetString(bytes.ToArray)
+    End Function
 
 End Class
