@@ -595,7 +595,7 @@ WHERE f_eliminar IS NULL AND id_solicitud_altabaja = " & id_solicitud, "revision
                 Dim empleado As String = IIf(IsDBNull(dtg_empleados.Rows(row.Index).Cells("cod_empleado").Value), "-1", dtg_empleados.Rows(row.Index).Cells("cod_empleado").Value)
 
                 If IsNumeric(cod_empleado) Then
-                    If cod_empleado = empleado Then
+                    If cod_empleado = empleado.TrimStart("0") Then
                         resultado = True
                     End If
                 Else

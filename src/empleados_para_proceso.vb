@@ -119,7 +119,26 @@ WHERE e.cod_empleado = " & cod_seleccionado.ToString() & " LIMIT 1")
         limpiar()
     End Sub
 
+    ''' <summary>
+    ''' Adds the selected employee to the list of the process orden; with a flag shown (a liftable definitive
+    ''' leave lets the button be pressed) the employee goes on it as not meeting the requirements (cumple 0).
+    ''' </summary>
     Private Sub bt_añadir_a_listado_Click(sender As Object, e As EventArgs) Handles bt_añadir_a_listado.Click
+        Dim captador As New ConsultasCaptador(id_asunto_, _auth_id, id_cliente_)
+        Dim cod_seleccionado As Long
+        If Not Long.TryParse(captador.id_dato(tb_buscar_empleado.Text), cod_seleccionado) Then
+            Return
+        End If
+        Dim listado As New DataTable
+        listado.Columns.Add("orden")
+        listado.Columns.Add("cod_empleado")
+        listado.Columns.Add("cumple")
+        listado.Columns.Add("e_crear")
+        listado.Columns.Add("f_crear")
+        listado.Rows.Add(orden, cod_seleccionado, If(lb_triple_a.Text = "" And lb_motivo_no_contratar.Text = "", 1, 0), _auth_id, Now)
+        If captador.insert_tabla(listado, "cptcn_procesos_seleccion_listado") <> 0 Then
+            MsgBox("Se ha añadido el empleado al listado")
+        End If
     End Sub
 
     Private Sub bloquear_incorporacion_a_listado(sender As Object, e As EventArgs)

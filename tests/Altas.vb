@@ -15,7 +15,7 @@ Public Class Altas
                         Assert.Equal(2, gestor.dtg_solicitudes.Rows.Count)
                         Assert.Equal({"(1) Centro Norte", "(2) Centro Sur"}, gestor.todos_datos)
                         Assert.Equal(2, gestor.todos_puestos.Count)
-                        Assert.Equal(5, gestor.todosEmpleados.Count)
+                        Assert.Equal(6, gestor.todosEmpleados.Count)
                         Assert.Contains("(000301) OBRERA UNO, MARTA", gestor.todosEmpleados)
                         Dim botones = New ConsultasCaptador(0, "100", 0).ObtenerControles(Of Button)(gestor.Controls.Find("gb_documentos_adjuntos", True)(0))
                         Assert.Equal({"DNI", "Contrato"}, botones.Select(Function(b) b.Text))

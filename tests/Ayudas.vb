@@ -137,7 +137,11 @@ Friend Module Ayudas
     End Function
 
     Function campo(Of T)(objeto As Object, nombre As String) As T
-        Return objeto.GetType.GetField(nombre, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(objeto)
+        Dim tipo As Type = objeto.GetType
+        While tipo.GetField(nombre, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance) Is Nothing
+            tipo = tipo.BaseType
+        End While
+        Return tipo.GetField(nombre, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(objeto)
     End Function
 
 End Module
@@ -177,8 +181,9 @@ Friend Class Avisos
                     CType(dialogo.Controls.Find(direccion, True)(0), Button).PerformClick()
                 Case "DialogForm"
                     atendidos.Add(dialogo)
-                    campo(Of FileDialog)(dialogo, "owner").FileName = fichero
-                    dialogo.DialogResult = DialogResult.OK
+                    Dim selector = campo(Of FileDialog)(dialogo, "owner")
+                    campo(Of ComboBox)(selector, "fileNameComboBox").Text = fichero
+                    campo(Of Button)(selector, "openSaveButton").PerformClick()
             End Select
         Next
     End Sub

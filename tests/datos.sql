@@ -1,5 +1,6 @@
 -- Test data: two delegations and centres, positions, employees with contracts, file types, e-mail recipients,
--- a "Gestor Central" user (100) and an office user (200).
+-- a "Gestor Central" user (100) and an office user (200); flags: 301 a triple-A incident, 302 a liftable
+-- definitive leave, 304 one that is not.
 INSERT INTO delegaciones (id_delegacion, delegacion, cod_delegacion_asuntos) VALUES (1, 'Madrid', 'MAD'), (2, 'Sevilla', 'SEV');
 INSERT INTO cuentas_cotizacion (id_cuenta_cotizacion, num_cuenta_cotizacion, id_delegacion) VALUES (1, '28111111111', 1), (2, '41222222222', 2);
 INSERT INTO centros_cotizacion (id_centro_cotizacion, centro_cotizacion, cod_empresa, id_cuenta_cotizacion) VALUES
@@ -11,7 +12,8 @@ INSERT INTO empleados (cod_empleado, nombre, apellidos, dni_sf, num_seg_soc, f_n
   (200, 'Luis', 'Administrativo Sur', '20000000B', '280000000200', '1985-02-02', 'Administrativo'),
   (301, 'Marta', 'Obrera Uno', '30100000C', '280000000301', '1990-03-03', 'Peón'),
   (302, 'Pedro', 'Obrero Dos', '30200000D', '280000000302', '1991-04-04', 'Albañil'),
-  (303, 'Rosa', 'Sin Marcas', '30300000E', '280000000303', '1992-05-05', 'Peón');
+  (303, 'Rosa', 'Sin Marcas', '30300000E', '280000000303', '1992-05-05', 'Peón'),
+  (304, 'Juan', 'Baja Firme', '30400000F', '280000000304', '1993-06-06', 'Peón');
 INSERT INTO historico_contratos (cod_empleado, id_centro_cotizacion, f_alta, f_baja) VALUES
   (100, 1, '2020-01-01', NULL), (200, 2, '2020-01-01', NULL), (301, 1, '2021-01-01', NULL), (302, 2, '2021-01-01', NULL);
 INSERT INTO empleados_dlg_gestion (id_empleado, id_delegacion, f_fin) VALUES (100, 1, NULL), (200, 2, NULL);
@@ -23,4 +25,4 @@ INSERT INTO cptcn_altasbajas_email_destinatarios (modo, email) VALUES
 INSERT INTO cptcn_incidencias_definicion_triple_AAA (id_triple_a, cod_triple_a) VALUES (1, 'AAA - Absentismo');
 INSERT INTO cptcn_incidencias_triple_AAA (cod_empleado, id_triple_a) VALUES (301, 1);
 INSERT INTO cptcn_causas_bajadefinitiva (id_causa_bajadefinitiva, cod_causa_bajadefinitiva) VALUES (1, 'Baja voluntaria');
-INSERT INTO cptcn_bajasdefinitivas (cod_empleado, id_causa, e_levantar_bajadefinitiva) VALUES (302, 1, 100);
+INSERT INTO cptcn_bajasdefinitivas (cod_empleado, id_causa, e_levantar_bajadefinitiva) VALUES (302, 1, 100), (304, 1, NULL);
