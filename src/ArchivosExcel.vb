@@ -5,14 +5,7 @@ Imports ClosedXML.Excel
 ''' </summary>
 Public Class ArchivosExcel
 
-    Dim id_asunto_ As Integer
-    Dim _auth_id As String
-    Dim id_cliente_ As Integer
-
     Public Sub New(id_asunto As Integer, auth_id As String, id_cliente As Integer)
-        id_asunto_ = id_asunto
-        _auth_id = auth_id
-        id_cliente_ = id_cliente
     End Sub
 
     ''' <summary>

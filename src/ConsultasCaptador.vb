@@ -6,14 +6,10 @@ Imports MySql.Data.MySqlClient
 ''' </summary>
 Public Class ConsultasCaptador
 
-    Dim id_asunto_ As Integer
     Dim _auth_id As String
-    Dim id_cliente_ As Integer
 
     Public Sub New(id_asunto As Integer, auth_id As String, id_cliente As Integer)
-        id_asunto_ = id_asunto
         _auth_id = auth_id
-        id_cliente_ = id_cliente
     End Sub
 
     Private Function comando(cnx As Conexion, sql As String, valores() As Object) As MySqlCommand

@@ -10,7 +10,6 @@ Public Class Enviar_email
     Dim id_asunto_ As Integer
     Dim _auth_id As String
     Dim id_cliente_ As Integer
-    Dim _permisos_cptcn As ArrayList
 
     ' The subject of each modo: 1 approval code, 2 management's authorisation, 3 authorised, 4 central management.
     Dim asuntos() As String = {"", "Código de visto bueno", "Autorización de dirección", "Solicitud autorizada", "Gestor central"}
@@ -19,7 +18,6 @@ Public Class Enviar_email
         id_asunto_ = id_asunto
         _auth_id = auth_id
         id_cliente_ = id_cliente
-        _permisos_cptcn = permisos_cptcn
     End Sub
 
     ''' <summary>

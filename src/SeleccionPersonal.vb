@@ -4,9 +4,7 @@
 Public Class SeleccionPersonal
     Inherits Form
 
-    Dim id_asunto_ As Integer
     Dim _auth_id As String
-    Dim id_cliente_ As Integer
     Dim _permisos_cptcn As ArrayList
 
     Public Shared Sub Main(args As String())
@@ -21,9 +19,7 @@ Public Class SeleccionPersonal
     End Sub
 
     Public Sub New(id_asunto As Integer, auth_id As String, id_cliente As Integer, permisos_cptcn As ArrayList)
-        id_asunto_ = id_asunto
         _auth_id = auth_id
-        id_cliente_ = id_cliente
         _permisos_cptcn = permisos_cptcn
         Text = "Selección de personal"
     End Sub

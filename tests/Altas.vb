@@ -30,32 +30,6 @@ Public Class Altas
                     End Sub)
     End Sub
 
-    Shared Function bd() As ConsultasCaptador
-        Return New ConsultasCaptador(0, "100", 0)
-    End Function
-
-    ''' <summary>
-    ''' Picks the centre and creates a request from the screen, answering its two messages.
-    ''' </summary>
-    Shared Sub nueva_solicitud(alta As Alta, centro As String)
-        elegir(alta.tb_centro_cotizacion, alta.lbx_centro_cotizacion, centro)
-        Using New Avisos
-            alta.bt_nueva_solicitud.PerformClick()
-        End Using
-    End Sub
-
-    ''' <summary>
-    ''' Picks an employee with a code and fills the hire data with the position posicion.
-    ''' </summary>
-    Shared Sub preparar_empleado(alta As Alta, empleado As String, puesto As String)
-        elegir(alta.tb_buscar_empleado, alta.lbx_buscar_empleado, empleado)
-        alta.bt_seleccionar_empleado.PerformClick()
-        elegir(alta.tb_puestos, alta.lbx_puestos, puesto)
-        alta.dtp_f_alta.Value = New Date(2027, 1, 10)
-        alta.tb_gc.Text = "10"
-        alta.tb_tc.Text = "401"
-    End Sub
-
     <Fact>
     Sub A2_el_centro_elegido_de_la_lista_rellena_ccc_e_id()
         en_pantalla(Sub()
@@ -92,10 +66,7 @@ Public Class Altas
     Sub A3_sin_centro_no_crea_nada_y_avisa()
         en_pantalla(Sub()
                         Dim alta = abrir_alta(200)
-                        Using avisos As New Avisos
-                            alta.bt_nueva_solicitud.PerformClick()
-                            Assert.Equal("No ha introducido centro de cotizacion. Proceso cancelado", avisos.textos.Last)
-                        End Using
+                        Assert.Equal("No ha introducido centro de cotizacion. Proceso cancelado", pulsar(alta.bt_nueva_solicitud).Last)
                     End Sub)
         Assert.Equal("0", bd().consulta_string("SELECT COUNT(*) as n FROM cptcn_altasbajas_solicitud", "n"))
     End Sub
@@ -103,15 +74,10 @@ Public Class Altas
     <Fact>
     Sub A4_recuperar_solicitud_trae_cabecera_estado_centro_empleados_y_copias()
         en_pantalla(Sub()
-                        Dim alta = abrir_alta(100)
-                        nueva_solicitud(alta, "norte")
-                        preparar_empleado(alta, "obrera", "peón")
-                        Using New Avisos
-                            alta.bt_añadir_empleado.PerformClick()
-                        End Using
+                        Dim alta = solicitud_con_empleado(100)
                         alta.tb_concopia.Text = "copia@example.com"
                         alta.bt_anadir_concopia.PerformClick()
-                        nueva_solicitud(alta, "sur")
+                        nueva_solicitud(alta, "norte")
                         Assert.Equal(0, alta.dtg_empleados.Rows.Count)
 
                         Dim fila = alta.dtg_solicitudes.Rows.Cast(Of DataGridViewRow).First(Function(f) f.Cells("id").Value = 1).Index
@@ -120,9 +86,9 @@ Public Class Altas
                         Assert.Equal(1, CInt(alta.tb_codigo.Tag))
                         Assert.Equal("Pendiente", alta.tb_estado.Text)
                         Assert.Equal("GESTORA CENTRAL, ANA", alta.tb_empleado.Text)
-                        Assert.Equal("(1) Centro Norte", alta.tb_centro_cotizacion.Text)
-                        Assert.Equal("1", alta.tb_id_centro_cotizacion.Text)
-                        Assert.Equal("28111111111", alta.tb_ccc.Text)
+                        Assert.Equal("(2) Centro Sur", alta.tb_centro_cotizacion.Text)
+                        Assert.Equal("2", alta.tb_id_centro_cotizacion.Text)
+                        Assert.Equal("41222222222", alta.tb_ccc.Text)
                         Assert.Equal("000301", alta.dtg_empleados.Rows(0).Cells("cod_empleado").Value)
                         Assert.Equal({"copia@example.com"}, campo(Of List(Of String))(alta, "list_cc"))
                         Assert.True(alta.bt_añadir_empleado.Enabled)
@@ -154,10 +120,7 @@ Public Class Altas
                         Dim alta = abrir_alta(200)
                         nueva_solicitud(alta, "sur")
                         preparar_empleado(alta, "obrera", "peón")
-                        Using avisos As New Avisos
-                            alta.bt_añadir_empleado.PerformClick()
-                            Assert.Equal({"Se ha añadido un empleado a la solicitud de alta"}, avisos.textos)
-                        End Using
+                        Assert.Equal({"Se ha añadido un empleado a la solicitud de alta"}, pulsar(alta.bt_añadir_empleado))
                         Assert.Equal(1, alta.dtg_empleados.Rows.Count)
                         Assert.Equal("", alta.tb_codigo_empleado.Text)
                     End Sub)
@@ -171,12 +134,7 @@ Public Class Altas
     <Fact>
     Sub A8_editar_una_fila_la_guarda_como_nueva_version()
         en_pantalla(Sub()
-                        Dim alta = abrir_alta(200)
-                        nueva_solicitud(alta, "sur")
-                        preparar_empleado(alta, "obrera", "peón")
-                        Using New Avisos
-                            alta.bt_añadir_empleado.PerformClick()
-                        End Using
+                        Dim alta = solicitud_con_empleado(200)
                         doble_clic(alta.dtg_empleados, 0)
                         Assert.Equal("000301", alta.tb_codigo_empleado.Text)
                         Assert.Equal("401", alta.tb_tc.Text)
@@ -184,10 +142,7 @@ Public Class Altas
                         elegir(alta.tb_puestos, alta.lbx_puestos, "007")
                         alta.tb_tc.Text = "502"
                         alta.dtg_empleados.Rows(0).Selected = True
-                        Using avisos As New Avisos
-                            alta.bt_actualizar_empleado.PerformClick()
-                            Assert.Equal({"Se ha modificado el empleado indicado"}, avisos.textos)
-                        End Using
+                        Assert.Equal({"Se ha modificado el empleado indicado"}, pulsar(alta.bt_actualizar_empleado))
                         Assert.Equal(1, alta.dtg_empleados.Rows.Count)
                         Assert.Equal("502", alta.dtg_empleados.Rows(0).Cells("TC").Value)
                     End Sub)
@@ -198,20 +153,12 @@ Public Class Altas
     <Fact>
     Sub A9_quitar_una_fila_tras_confirmar()
         en_pantalla(Sub()
-                        Dim alta = abrir_alta(200)
-                        nueva_solicitud(alta, "sur")
-                        For Each empleado In {"obrera", "obrero"}
-                            preparar_empleado(alta, empleado, If(empleado = "obrera", "peón", "albañil"))
-                            Using New Avisos
-                                alta.bt_añadir_empleado.PerformClick()
-                            End Using
-                        Next
+                        Dim alta = solicitud_con_empleado(200)
+                        preparar_empleado(alta, "obrero", "albañil")
+                        pulsar(alta.bt_añadir_empleado)
                         alta.dtg_empleados.ClearSelection()
                         alta.dtg_empleados.Rows(1).Selected = True
-                        Using avisos As New Avisos(DialogResult.Yes)
-                            alta.bt_eliminar_empleado.PerformClick()
-                            Assert.Equal("Se ha eliminado el empleado indicado", avisos.textos.Last)
-                        End Using
+                        Assert.Equal("Se ha eliminado el empleado indicado", pulsar(alta.bt_eliminar_empleado, DialogResult.Yes).Last)
                         Assert.Equal(1, alta.dtg_empleados.Rows.Count)
                         Assert.Equal("000302", alta.dtg_empleados.Rows(0).Cells("cod_empleado").Value)
                     End Sub)
@@ -221,12 +168,7 @@ Public Class Altas
     <Fact>
     Sub A10_borrar_solicitud_solo_sin_empleados_y_A11_refrescar_la_lista()
         en_pantalla(Sub()
-                        Dim alta = abrir_alta(200)
-                        nueva_solicitud(alta, "sur")
-                        preparar_empleado(alta, "obrera", "peón")
-                        Using New Avisos
-                            alta.bt_añadir_empleado.PerformClick()
-                        End Using
+                        Dim alta = solicitud_con_empleado(200)
                         nueva_solicitud(alta, "norte")
                         bd().ejecutar_update("INSERT INTO cptcn_altasbajas_solicitud (id_centro_cotizacion, tipo, e_crear, f_crear) VALUES (1, 'A', 200, Now())")
                         alta.bt_actualizar_solicitud.PerformClick()

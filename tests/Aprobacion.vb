@@ -4,37 +4,6 @@ Public Class Aprobacion
         reiniciar_bd()
     End Sub
 
-    Shared Function bd() As ConsultasCaptador
-        Return New ConsultasCaptador(0, "100", 0)
-    End Function
-
-    ''' <summary>
-    ''' A request of cod in state 1 with one employee, made from the screen.
-    ''' </summary>
-    Shared Function solicitud_con_empleado(cod As Integer) As Alta
-        Dim alta = abrir_alta(cod)
-        Altas.nueva_solicitud(alta, "sur")
-        Altas.preparar_empleado(alta, "obrera", "peón")
-        Using New Avisos
-            alta.bt_añadir_empleado.PerformClick()
-        End Using
-        Return alta
-    End Function
-
-    Shared Function estado() As Integer
-        Return CInt(bd().consulta_string("SELECT id_tipodeestado FROM cptcn_altasbajas_solicitud_estados WHERE f_eliminar IS NULL AND id_solicitud_altabaja = 1", "id_tipodeestado"))
-    End Function
-
-    Shared Function autorizacion(columna As String) As String
-        Return bd().consulta_string("SELECT " & columna & " FROM cptcn_altasbajas_solicitud_autorizacion WHERE f_eliminar IS NULL AND id_solicitud_altabaja = 1", columna)
-    End Function
-
-    Shared Sub pulsar(boton As Button, ParamArray respuestas() As DialogResult)
-        Using New Avisos(respuestas)
-            boton.PerformClick()
-        End Using
-    End Sub
-
     ''' <summary>
     ''' Asks for the approval code (state 2) and enters it: state 3 without an open central-management period.
     ''' </summary>
@@ -51,10 +20,7 @@ Public Class Aprobacion
                         Dim alta = solicitud_con_empleado(200)
                         alta.tb_concopia.Text = "copia@example.com"
                         alta.bt_anadir_concopia.PerformClick()
-                        Using avisos As New Avisos
-                            alta.bt_solicitar_vb.PerformClick()
-                            Assert.Equal({"Enhorabuena, su solicitud de nuevas altas se ha generado con éxito."}, avisos.textos)
-                        End Using
+                        Assert.Equal({"Enhorabuena, su solicitud de nuevas altas se ha generado con éxito."}, pulsar(alta.bt_solicitar_vb))
                         Assert.Equal("Cód VB en gestión", alta.tb_estado.Text)
                         Assert.True(alta.tb_codigo_vb.Enabled)
                         hoja = alta.crear_fichero(1, 2)
@@ -79,15 +45,12 @@ Public Class Aprobacion
     Sub A12_sin_empleados_se_rechaza_y_sin_autorizacion_marca_la_solicitud_tramitada()
         en_pantalla(Sub()
                         Dim alta = abrir_alta(200)
-                        Altas.nueva_solicitud(alta, "sur")
-                        Using avisos As New Avisos
-                            alta.bt_solicitar_vb.PerformClick()
-                            Assert.Equal({"No puede solicitar el visto bueno si no incluye algún empleado para dar de alta. Proceso cancelado"}, avisos.textos)
-                        End Using
+                        nueva_solicitud(alta, "sur")
+                        Assert.Equal({"No puede solicitar el visto bueno si no incluye algún empleado para dar de alta. Proceso cancelado"}, pulsar(alta.bt_solicitar_vb))
                         Assert.Equal(1, estado())
                         Assert.Empty(correos())
 
-                        Altas.preparar_empleado(alta, "obrera", "peón")
+                        preparar_empleado(alta, "obrera", "peón")
                         pulsar(alta.bt_añadir_empleado)
                         alta.ck_solicitar_sin_autorizacion.Checked = True
                         pulsar(alta.bt_solicitar_vb)
@@ -108,8 +71,8 @@ Public Class Aprobacion
                         Assert.Equal({"visto.bueno@example.com", "gestor.central@example.com"}, correos().Select(Function(c) c.para))
 
                         alta.ck_tramitar_gestor_central.Checked = True
-                        Altas.nueva_solicitud(alta, "norte")
-                        Altas.preparar_empleado(alta, "obrero", "albañil")
+                        nueva_solicitud(alta, "norte")
+                        preparar_empleado(alta, "obrero", "albañil")
                         pulsar(alta.bt_añadir_empleado)
                         pulsar(alta.bt_solicitar_vb)
                         alta.tb_codigo_vb.Text = bd().consulta_string("SELECT codigo_vb FROM cptcn_altasbajas_solicitud_autorizacion WHERE id_solicitud_altabaja = 2", "codigo_vb")
@@ -126,10 +89,7 @@ Public Class Aprobacion
                         Dim alta = solicitud_con_empleado(200)
                         pulsar(alta.bt_solicitar_vb)
                         alta.tb_codigo_vb.Text = If(autorizacion("codigo_vb") = "1234", "4321", "1234")
-                        Using avisos As New Avisos
-                            alta.bt_codigo_vb.PerformClick()
-                            Assert.Equal({"Lo siento, su solicitud de nuevas altas no es correcta, se ha generado una revisión. Proceda a modificar los datos y vuelva a tramitarla."}, avisos.textos)
-                        End Using
+                        Assert.Equal({"Lo siento, su solicitud de nuevas altas no es correcta, se ha generado una revisión. Proceda a modificar los datos y vuelva a tramitarla."}, pulsar(alta.bt_codigo_vb))
                         Assert.Equal("Pendiente", alta.tb_estado.Text)
                         Assert.EndsWith(" Rev 1", alta.tb_codigo.Text)
                     End Sub)
@@ -251,7 +211,7 @@ Public Class Aprobacion
     Sub A18_anular_el_alta_de_un_empleado_avisa_y_pasa_a_7()
         en_pantalla(Sub()
                         Dim gestor = solicitud_con_empleado(100)
-                        Altas.preparar_empleado(gestor, "obrero", "albañil")
+                        preparar_empleado(gestor, "obrero", "albañil")
                         pulsar(gestor.bt_añadir_empleado)
                         hasta_estado_5(gestor)
                         pulsar(gestor.bt_solicitud_tramitada, DialogResult.Yes)
@@ -265,17 +225,11 @@ Public Class Aprobacion
                             For i = 0 To seleccion - 1
                                 alta.dtg_empleados.Rows(i).Selected = True
                             Next
-                            Using avisos As New Avisos
-                                alta.bt_anular_alta.PerformClick()
-                                Assert.Equal({"Solo puede anular empleados de uno en uno. Proceso cancelado"}, avisos.textos)
-                            End Using
+                            Assert.Equal({"Solo puede anular empleados de uno en uno. Proceso cancelado"}, pulsar(alta.bt_anular_alta))
                         Next
                         alta.dtg_empleados.ClearSelection()
                         alta.dtg_empleados.Rows(1).Selected = True
-                        Using avisos As New Avisos
-                            alta.bt_anular_alta.PerformClick()
-                            Assert.Equal({"Enhorabuena, su solicitud de anulación se ha generado con éxito."}, avisos.textos)
-                        End Using
+                        Assert.Equal({"Enhorabuena, su solicitud de anulación se ha generado con éxito."}, pulsar(alta.bt_anular_alta))
                         Assert.Equal(7, CInt(alta.tb_estado.Tag))
                         Assert.Contains("Anula", alta.tb_estado.Text)
                     End Sub)

@@ -144,6 +144,59 @@ Friend Module Ayudas
         Return tipo.GetField(nombre, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(objeto)
     End Function
 
+    Function bd() As ConsultasCaptador
+        Return New ConsultasCaptador(0, "100", 0)
+    End Function
+
+    ''' <summary>
+    ''' Picks the centre and creates a request from the screen, answering its two messages.
+    ''' </summary>
+    Sub nueva_solicitud(alta As Alta, centro As String)
+        elegir(alta.tb_centro_cotizacion, alta.lbx_centro_cotizacion, centro)
+        pulsar(alta.bt_nueva_solicitud)
+    End Sub
+
+    ''' <summary>
+    ''' Picks an employee with a code and fills the hire data with the position puesto.
+    ''' </summary>
+    Sub preparar_empleado(alta As Alta, empleado As String, puesto As String)
+        elegir(alta.tb_buscar_empleado, alta.lbx_buscar_empleado, empleado)
+        alta.bt_seleccionar_empleado.PerformClick()
+        elegir(alta.tb_puestos, alta.lbx_puestos, puesto)
+        alta.dtp_f_alta.Value = New Date(2027, 1, 10)
+        alta.tb_gc.Text = "10"
+        alta.tb_tc.Text = "401"
+    End Sub
+
+    ''' <summary>
+    ''' A request of cod in state 1 with one employee, made from the screen.
+    ''' </summary>
+    Function solicitud_con_empleado(cod As Integer) As Alta
+        Dim alta = abrir_alta(cod)
+        nueva_solicitud(alta, "sur")
+        preparar_empleado(alta, "obrera", "peón")
+        pulsar(alta.bt_añadir_empleado)
+        Return alta
+    End Function
+
+    Function estado() As Integer
+        Return CInt(bd().consulta_string("SELECT id_tipodeestado FROM cptcn_altasbajas_solicitud_estados WHERE f_eliminar IS NULL AND id_solicitud_altabaja = 1", "id_tipodeestado"))
+    End Function
+
+    Function autorizacion(columna As String) As String
+        Return bd().consulta_string("SELECT " & columna & " FROM cptcn_altasbajas_solicitud_autorizacion WHERE f_eliminar IS NULL AND id_solicitud_altabaja = 1", columna)
+    End Function
+
+    ''' <summary>
+    ''' Clicks the button, answers its message boxes with respuestas (else OK) and returns their texts.
+    ''' </summary>
+    Function pulsar(boton As Button, ParamArray respuestas() As DialogResult) As List(Of String)
+        Using avisos As New Avisos(respuestas)
+            boton.PerformClick()
+            Return avisos.textos
+        End Using
+    End Function
+
 End Module
 
 ''' <summary>

@@ -27,7 +27,7 @@ Public Class Documentos
         Dim copia = Path.Combine(Path.GetTempPath(), "dni-marta.pdf")
         File.Delete(copia)
         en_pantalla(Sub()
-                        Dim alta = Aprobacion.solicitud_con_empleado(200)
+                        Dim alta = solicitud_con_empleado(200)
                         doble_clic(alta.dtg_empleados, 0)
                         Dim dni = alta.Controls.Find("1", True)(0)
                         Assert.Equal(SystemColors.Control, dni.BackColor)

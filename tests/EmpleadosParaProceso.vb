@@ -81,10 +81,7 @@ Public Class EmpleadosParaProceso
                         proceso.orden = 7
                         For Each empleado In {"obrero dos", "sin marcas"}
                             seleccionar(proceso, empleado)
-                            Using avisos As New Avisos
-                                proceso.bt_añadir_a_listado.PerformClick()
-                                Assert.Equal({"Se ha añadido el empleado al listado"}, avisos.textos)
-                            End Using
+                            Assert.Equal({"Se ha añadido el empleado al listado"}, pulsar(proceso.bt_añadir_a_listado))
                         Next
                         proceso.tb_buscar_empleado.Text = "nadie"
                         proceso.bt_añadir_a_listado.PerformClick()

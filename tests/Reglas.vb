@@ -4,10 +4,6 @@ Public Class Reglas
         reiniciar_bd()
     End Sub
 
-    Shared Function bd() As ConsultasCaptador
-        Return New ConsultasCaptador(0, "100", 0)
-    End Function
-
     Shared Function activos(alta As Alta) As String
         Dim controles As Control() = {alta.bt_solicitar_vb, alta.tb_codigo_vb, alta.bt_codigo_vb, alta.bt_solicitar_autorizacion, alta.tb_codigo_autorizacion,
             alta.bt_codigo_autorizacion, alta.bt_solicitud_tramitada, alta.bt_añadir_empleado, alta.bt_eliminar_empleado, alta.bt_actualizar_empleado,
@@ -21,41 +17,38 @@ Public Class Reglas
         Dim administrativo = {"", "bt_solicitar_vb " & empleados, "tb_codigo_vb bt_codigo_vb", "", "", "", "bt_anular_alta", "bt_anular_alta", "bt_anular_alta", "bt_anular_alta"}
         Dim gestor = {"", "bt_solicitar_vb " & empleados, "tb_codigo_vb bt_codigo_vb bt_ver_codigo", "bt_solicitar_autorizacion " & empleados,
             "tb_codigo_autorizacion bt_codigo_autorizacion", "bt_solicitud_tramitada", "bt_anular_alta", "bt_anular_alta", "bt_anular_alta", "bt_anular_alta"}
-        For estado = 1 To 9
+        For tipo = 1 To 9
             bd().ejecutar_update("INSERT INTO cptcn_altasbajas_solicitud (tipo, e_crear, f_crear) VALUES ('A', 100, Now())")
-            bd().ejecutar_update("INSERT INTO cptcn_altasbajas_solicitud_estados (id_solicitud_altabaja, id_tipodeestado) VALUES (@p0, @p0)", estado)
+            bd().ejecutar_update("INSERT INTO cptcn_altasbajas_solicitud_estados (id_solicitud_altabaja, id_tipodeestado) VALUES (@p0, @p0)", tipo)
         Next
         en_pantalla(Sub()
                         For Each usuario In {200, 100}
                             Dim alta = abrir_alta(usuario)
                             Dim esperados = If(usuario = 100, gestor, administrativo)
-                            For estado = 0 To 9
-                                alta.tb_estado.Tag = estado
-                                alta.tb_estado.Text = "estado " & estado
-                                Assert.Equal(esperados(estado), activos(alta))
-                                If estado > 0 Then Assert.Equal(alta.bt_añadir_empleado.Enabled, bd().modificar_altas_bajas(estado, alta._permisos_cptcn))
+                            For tipo = 0 To 9
+                                alta.tb_estado.Tag = tipo
+                                alta.tb_estado.Text = "estado " & tipo
+                                Assert.Equal(esperados(tipo), activos(alta))
+                                If tipo > 0 Then Assert.Equal(alta.bt_añadir_empleado.Enabled, bd().modificar_altas_bajas(tipo, alta._permisos_cptcn))
                             Next
                         Next
                     End Sub)
     End Sub
 
     Shared Function intentar(alta As Alta, ParamArray respuestas() As DialogResult) As String
-        Using avisos As New Avisos(respuestas)
-            alta.bt_añadir_empleado.PerformClick()
-            Return String.Join(" / ", avisos.textos)
-        End Using
+        Return String.Join(" / ", pulsar(alta.bt_añadir_empleado, respuestas))
     End Function
 
     <Fact>
     Sub anadir_empleado_rechaza_estado_datos_personales_repetidos_datos_de_alta_y_otra_categoria()
         en_pantalla(Sub()
-                        Dim alta = Aprobacion.solicitud_con_empleado(200)
+                        Dim alta = solicitud_con_empleado(200)
 
-                        Altas.preparar_empleado(alta, "obrera", "peón")
+                        preparar_empleado(alta, "obrera", "peón")
                         Assert.Equal("El empleado introducido ya se encuentra en el listado. Proceso cancelado", intentar(alta))
-                        Altas.preparar_empleado(alta, "obrero", "peón")
+                        preparar_empleado(alta, "obrero", "peón")
                         Assert.StartsWith("La categoria indicada no coincide con la última categoria registrada en Doraemon.", intentar(alta))
-                        Altas.preparar_empleado(alta, "obrero", "albañil")
+                        preparar_empleado(alta, "obrero", "albañil")
                         alta.tb_gc.Text = ""
                         Assert.Equal("Los datos del empleado relativos al alta no son correctos. Por favor revisalos. Proceso cancelado", intentar(alta))
 
@@ -73,7 +66,7 @@ Public Class Reglas
                         Assert.Equal("NUEVA, PERSONA", alta.dtg_empleados.Rows.Cast(Of DataGridViewRow).Last.Cells("nombre").Value)
 
                         bd().ejecutar_update("UPDATE cptcn_altasbajas_solicitud_estados SET id_tipodeestado = 2")
-                        Altas.preparar_empleado(alta, "obrero", "albañil")
+                        preparar_empleado(alta, "obrero", "albañil")
                         Assert.Equal("El estado de la solicitud no permite su modificación. Proceso cancelado", intentar(alta))
                     End Sub)
         Assert.Equal("2", bd().consulta_string("SELECT COUNT(*) as n FROM cptcn_altasbajas_solicitud_datos", "n"))
@@ -97,12 +90,12 @@ Public Class Reglas
                         bd().ejecutar_update("INSERT INTO cptcn_altasbajas_solicitud (tipo, e_crear, f_crear) VALUES ('A', 100, Now())")
                         Dim sorteado = alta.solicitar_codigo_autorizacion(0, -1, 1)
                         Assert.Matches("^[0-9]{4}$", sorteado)
-                        Assert.Equal(sorteado, Aprobacion.autorizacion("codigo_vb"))
+                        Assert.Equal(sorteado, autorizacion("codigo_vb"))
                         Assert.Equal("2002", alta.solicitar_codigo_autorizacion(1, 2002, 1))
-                        Assert.Equal("", Aprobacion.autorizacion("codigo_direccion"))
+                        Assert.Equal("", autorizacion("codigo_direccion"))
                         bd().ejecutar_update("UPDATE cptcn_altasbajas_solicitud_autorizacion SET ok_vb = '1'")
                         Assert.Equal("1001", alta.solicitar_codigo_autorizacion(1, 1001, 1))
-                        Assert.Equal("1001 100", Aprobacion.autorizacion("CONCAT(codigo_direccion, ' ', gestor_central)"))
+                        Assert.Equal("1001 100", autorizacion("CONCAT(codigo_direccion, ' ', gestor_central)"))
                     End Sub)
     End Sub
 
@@ -110,35 +103,26 @@ Public Class Reglas
     Sub si_el_correo_falla_la_solicitud_y_la_anulacion_vuelven_atras()
         Dim error_correo = "No se ha podido enviar la comunicación por email, puede haber un problema de servidor de correo, pongase en contacto con el departamento de desarrollo. Proceso cancelado"
         en_pantalla(Sub()
-                        Dim alta = Aprobacion.solicitud_con_empleado(200)
+                        Dim alta = solicitud_con_empleado(200)
                         bd().ejecutar_update("UPDATE cptcn_altasbajas_email_destinatarios SET f_eliminar = Now()")
-                        Using avisos As New Avisos
-                            alta.bt_solicitar_vb.PerformClick()
-                            Assert.Equal({error_correo}, avisos.textos)
-                        End Using
-                        Assert.Equal(1, Aprobacion.estado())
-                        Assert.Equal("0", Aprobacion.autorizacion("ok_vb"))
+                        Assert.Equal({error_correo}, pulsar(alta.bt_solicitar_vb))
+                        Assert.Equal(1, estado())
+                        Assert.Equal("0", autorizacion("ok_vb"))
 
                         bd().ejecutar_update("UPDATE cptcn_altasbajas_email_destinatarios SET f_eliminar = NULL")
-                        Aprobacion.pulsar(alta.bt_solicitar_vb)
+                        pulsar(alta.bt_solicitar_vb)
                         bd().ejecutar_update("UPDATE cptcn_altasbajas_email_destinatarios SET f_eliminar = Now()")
-                        alta.tb_codigo_vb.Text = Aprobacion.autorizacion("codigo_vb")
-                        Using avisos As New Avisos
-                            alta.bt_codigo_vb.PerformClick()
-                            Assert.Equal({error_correo}, avisos.textos)
-                        End Using
-                        Assert.Equal(2, Aprobacion.estado())
-                        Assert.Equal("0 ", Aprobacion.autorizacion("CONCAT(ok_vb, ' ', IFNULL(f_ok_vb, ''))"))
+                        alta.tb_codigo_vb.Text = autorizacion("codigo_vb")
+                        Assert.Equal({error_correo}, pulsar(alta.bt_codigo_vb))
+                        Assert.Equal(2, estado())
+                        Assert.Equal("0 ", autorizacion("CONCAT(ok_vb, ' ', IFNULL(f_ok_vb, ''))"))
 
                         bd().ejecutar_update("UPDATE cptcn_altasbajas_solicitud_estados SET id_tipodeestado = 6")
                         alta.tb_estado.Tag = 6
                         alta.tb_estado.Text = "Tramitada"
                         alta.dtg_empleados.Rows(0).Selected = True
-                        Using avisos As New Avisos
-                            alta.bt_anular_alta.PerformClick()
-                            Assert.Equal({error_correo}, avisos.textos)
-                        End Using
-                        Assert.Equal(6, Aprobacion.estado())
+                        Assert.Equal({error_correo}, pulsar(alta.bt_anular_alta))
+                        Assert.Equal(6, estado())
                     End Sub)
         Assert.Equal("0", bd().consulta_string("SELECT COUNT(*) as n FROM cptcn_altasbajas_solicitud_datos WHERE f_anular IS NOT NULL OR f_eliminar IS NOT NULL OR observaciones <> ''", "n"))
     End Sub
