@@ -101,6 +101,7 @@ Friend Module Ayudas
         pulsar_en_principal(cod, "bt_altas")
         Dim alta As Alta = abierto(Of Alta)()
         alta.Activate()
+        esperar(Function() Form.ActiveForm Is alta)
         esperar(Function() alta.todosEmpleados IsNot Nothing AndAlso Not alta.BackgroundWorker_empleados.IsBusy)
         Return alta
     End Function
@@ -121,7 +122,11 @@ Friend Module Ayudas
         lanzar(lbx, "OnKeyUp", New KeyEventArgs(Keys.Enter))
     End Sub
 
+    ''' <summary>
+    ''' Double-clicks a row of a grid of the active form (the window manager gives it back after a message box).
+    ''' </summary>
     Sub doble_clic(dtg As DataGridView, fila As Integer)
+        esperar(Function() Form.ActiveForm Is dtg.FindForm())
         lanzar(dtg, "OnCellDoubleClick", New DataGridViewCellEventArgs(0, fila))
     End Sub
 
