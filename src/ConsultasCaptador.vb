@@ -39,12 +39,13 @@ Public Class ConsultasCaptador
     End Function
 
     ''' <summary>
-    ''' The first row's campo, or "" when there is no row, no such column or a NULL.
+    ''' The last row's campo, as the program's own reader loops keep the last value read, so the newest of
+    ''' several live rows wins; "" when there is no row, no such column or a NULL.
     ''' </summary>
     Public Function consulta_string(sql As String, campo As String, ParamArray valores() As Object) As String
         Dim dt As DataTable = consulta_datatable(sql, valores)
         If dt.Rows.Count = 0 OrElse Not dt.Columns.Contains(campo) Then Return ""
-        Return dt.Rows(0)(campo).ToString
+        Return dt.Rows(dt.Rows.Count - 1)(campo).ToString
     End Function
 
     ''' <summary>

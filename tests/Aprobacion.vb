@@ -98,6 +98,22 @@ Public Class Aprobacion
     End Sub
 
     <Fact>
+    Sub A13_tras_un_codigo_erroneo_vale_el_nuevo_codigo_enviado()
+        en_pantalla(Sub()
+                        Dim alta = solicitud_con_empleado(100)
+                        pulsar(alta.bt_solicitar_vb)
+                        alta.tb_codigo_vb.Text = If(autorizacion("codigo_vb") = "1234", "4321", "1234")
+                        pulsar(alta.bt_codigo_vb)
+                        pulsar(alta.bt_solicitar_vb)
+                        Dim nuevo = Text.RegularExpressions.Regex.Match(correos().Last.texto, "Código: ([0-9]{4})").Groups(1).Value
+                        alta.bt_ver_codigo.PerformClick()
+                        Assert.Equal(nuevo, alta.tb_codigo_vb.Text)
+                        pulsar(alta.bt_codigo_vb)
+                        Assert.Equal(3, CInt(alta.tb_estado.Tag))
+                    End Sub)
+    End Sub
+
+    <Fact>
     Sub A14_gestor_central_ve_el_codigo_en_estado_2()
         en_pantalla(Sub()
                         Dim alta = solicitud_con_empleado(100)
