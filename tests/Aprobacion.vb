@@ -13,6 +13,15 @@ Public Class Aprobacion
         pulsar(alta.bt_codigo_vb)
     End Sub
 
+    ''' <summary>
+    ''' Asks for the approval code (state 2) and enters a wrong one; returns the texts of its messages.
+    ''' </summary>
+    Shared Function codigo_vb_erroneo(alta As Alta) As List(Of String)
+        pulsar(alta.bt_solicitar_vb)
+        alta.tb_codigo_vb.Text = If(autorizacion("codigo_vb") = "1234", "4321", "1234")
+        Return pulsar(alta.bt_codigo_vb)
+    End Function
+
     <Fact>
     Sub A12_solicitar_vb_escribe_la_hoja_guarda_el_codigo_envia_el_correo_y_pasa_a_2()
         Dim hoja As String = ""
@@ -87,9 +96,7 @@ Public Class Aprobacion
     Sub A13_codigo_vb_erroneo_vuelve_a_1_con_nueva_revision()
         en_pantalla(Sub()
                         Dim alta = solicitud_con_empleado(200)
-                        pulsar(alta.bt_solicitar_vb)
-                        alta.tb_codigo_vb.Text = If(autorizacion("codigo_vb") = "1234", "4321", "1234")
-                        Assert.Equal({"Lo siento, su solicitud de nuevas altas no es correcta, se ha generado una revisión. Proceda a modificar los datos y vuelva a tramitarla."}, pulsar(alta.bt_codigo_vb))
+                        Assert.Equal({"Lo siento, su solicitud de nuevas altas no es correcta, se ha generado una revisión. Proceda a modificar los datos y vuelva a tramitarla."}, codigo_vb_erroneo(alta))
                         Assert.Equal("Pendiente", alta.tb_estado.Text)
                         Assert.EndsWith(" Rev 1", alta.tb_codigo.Text)
                     End Sub)
@@ -101,9 +108,7 @@ Public Class Aprobacion
     Sub A13_tras_un_codigo_erroneo_vale_el_nuevo_codigo_enviado()
         en_pantalla(Sub()
                         Dim alta = solicitud_con_empleado(100)
-                        pulsar(alta.bt_solicitar_vb)
-                        alta.tb_codigo_vb.Text = If(autorizacion("codigo_vb") = "1234", "4321", "1234")
-                        pulsar(alta.bt_codigo_vb)
+                        codigo_vb_erroneo(alta)
                         pulsar(alta.bt_solicitar_vb)
                         Dim nuevo = Text.RegularExpressions.Regex.Match(correos().Last.texto, "Código: ([0-9]{4})").Groups(1).Value
                         alta.bt_ver_codigo.PerformClick()
