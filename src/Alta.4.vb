@@ -392,17 +392,17 @@ IFNULL(e.grupo_categoria,'')), '}') as cod FROM excel_puestos_solvirel as e WHER
                                                                             "e_eliminar = " & _auth_id &
                                     " WHERE id_dato_solicitud_altabaja = " & id_dato_actual)
                 ' Only exactly one updated row counts as deleted. Selected rows are updated one by
-                ' one, and the grid is reloaded after each.
+                ' one, and the grid is reloaded once they all are.
                 If filas_eliminadas = 1 Then
                     MsgBox("Se ha eliminado el empleado indicado")
-
-                    Dim bs_cg As New BindingSource
-
-                    bs_cg.DataSource = actualizar_empleados_alta(id_solicitud_actual)
-
-                    dtg_empleados.DataSource = bs_cg
                 End If
             Next
+
+            Dim bs_cg As New BindingSource
+
+            bs_cg.DataSource = actualizar_empleados_alta(id_solicitud_actual)
+
+            dtg_empleados.DataSource = bs_cg
         End If
 
     End Sub

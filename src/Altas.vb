@@ -369,13 +369,15 @@ WHERE d.id_dato_solicitud_altabaja = @id_dato_solicitud_altabaja", "id_puesto")
 
     ''' <summary>
     ''' A request is only soft-deleted, by setting f_eliminar and e_eliminar, and only when it has
-    ''' no live data rows. resultado stays -1 when no such row is found.
+    ''' no live data rows. resultado starts at -1 for each selected request and stays -1 when no such
+    ''' row is found.
     ''' </summary>
     Private Sub bt_eliminar_solicitud_Click(sender As Object, e As EventArgs) Handles bt_eliminar_solicitud.Click
         ' ELIMINAMOS LA SOLICITUD DE ALTA SELECCIONADA EN CASO DE QUE NO EXISTAN DATOS ASOCIADOS A LA MISMA PARA DARLE UN TRATAMIENTO
         Dim consultas_captador As New ConsultasCaptador(id_asunto_, _auth_id, id_cliente_)
         Dim resultado As Integer = -1
         For Each row In dtg_solicitudes.SelectedRows
+            resultado = -1
             Dim dr As MySqlDataReader
             Dim cnx As New Conexion
             If Not cnx.isOpen() Then cnx.abrirConexion()
@@ -402,12 +404,9 @@ WHERE d.id_dato_solicitud_altabaja = @id_dato_solicitud_altabaja", "id_puesto")
 
                 If resultado = -1 Then
                     Dim delete_solicitud As Integer = consultas_captador.ejecutar_update("UPDATE cptcn_altasbajas_solicitud SET f_eliminar = Now(), e_eliminar = " & _auth_id & " WHERE id_solicitud_altabaja = " & id_solicitud_altabaja)
-                    ' The message and reload happen only when exactly one request row was marked.
+                    ' The message happens only when exactly one request row was marked.
                     If delete_solicitud = 1 Then
                         MsgBox("Se ha eliminado la solicitud " & nombre_solicitud_altabaja)
-                        Dim bs As New BindingSource()
-                        bs.DataSource = actualizar_solicitud_alta(_auth_id)
-                        dtg_solicitudes.DataSource = bs
 
                     End If
                 End If
@@ -417,6 +416,10 @@ WHERE d.id_dato_solicitud_altabaja = @id_dato_solicitud_altabaja", "id_puesto")
                 MsgBox("Error numero: " & Err.Number & (Err.Description))
             End Try
         Next
+        ' The list is reloaded once every selected request has been handled.
+        Dim bs As New BindingSource()
+        bs.DataSource = actualizar_solicitud_alta(_auth_id)
+        dtg_solicitudes.DataSource = bs
     End Sub
 
 

@@ -161,8 +161,17 @@ Public Class Altas
                         Assert.Equal("Se ha eliminado el empleado indicado", pulsar(alta.bt_eliminar_empleado, DialogResult.Yes).Last)
                         Assert.Equal(1, alta.dtg_empleados.Rows.Count)
                         Assert.Equal("000302", alta.dtg_empleados.Rows(0).Cells("cod_empleado").Value)
+
+                        preparar_empleado(alta, "obrera", "peón")
+                        pulsar(alta.bt_añadir_empleado)
+                        ' Selected bottom-up: SelectedRows lists the last selected first, so the rows go top-down.
+                        For Each fila In alta.dtg_empleados.Rows.Cast(Of DataGridViewRow).Reverse
+                            fila.Selected = True
+                        Next
+                        Assert.Equal({"Se ha eliminado el empleado indicado", "Se ha eliminado el empleado indicado"}, pulsar(alta.bt_eliminar_empleado, DialogResult.Yes).Skip(1))
+                        Assert.Equal(0, alta.dtg_empleados.Rows.Count)
                     End Sub)
-        Assert.Equal("301", bd().consulta_string("SELECT cod_empleado FROM cptcn_altasbajas_solicitud_datos WHERE f_eliminar IS NOT NULL", "cod_empleado"))
+        Assert.Equal("301,302,301", bd().consulta_string("SELECT GROUP_CONCAT(cod_empleado ORDER BY id_dato_solicitud_altabaja) as v FROM cptcn_altasbajas_solicitud_datos WHERE f_eliminar IS NOT NULL", "v"))
     End Sub
 
     <Fact>
@@ -183,11 +192,25 @@ Public Class Altas
                             End Using
                         Next
                         Assert.Equal(2, alta.dtg_solicitudes.Rows.Count)
+
+                        ' Request 1, which has an employee, lies between two empty ones (no state, state 2).
+                        bd().ejecutar_update("INSERT INTO cptcn_altasbajas_solicitud (id_centro_cotizacion, tipo, e_crear, f_crear) VALUES (1, 'A', 200, Now())")
+                        bd().ejecutar_update("INSERT INTO cptcn_altasbajas_solicitud_estados (id_solicitud_altabaja, id_tipodeestado) VALUES (4, 2)")
+                        alta.bt_actualizar_solicitud.PerformClick()
+                        Assert.Equal({3, 1, 4}, alta.dtg_solicitudes.Rows.Cast(Of DataGridViewRow).Select(Function(f) CInt(f.Cells("id").Value)))
+                        Using avisos As New Avisos
+                            For Each fila In alta.dtg_solicitudes.Rows.Cast(Of DataGridViewRow).Reverse
+                                fila.Selected = True
+                            Next
+                            alta.bt_eliminar_solicitud.PerformClick()
+                            Assert.Equal({"Se ha eliminado la solicitud " & Format(3, "00000") & "-" & Year(Now), "Se ha eliminado la solicitud " & Format(4, "00000") & "-" & Year(Now)}, avisos.textos.OrderBy(Function(t) t))
+                        End Using
+                        Assert.Equal(1, alta.dtg_solicitudes.Rows.Count)
                         bd().ejecutar_update("INSERT INTO cptcn_altasbajas_solicitud (id_centro_cotizacion, tipo, e_crear, f_crear) VALUES (1, 'A', 200, Now())")
                         lanzar_tick(alta.tmr_actualizar_altas)
-                        Assert.Equal(3, alta.dtg_solicitudes.Rows.Count)
+                        Assert.Equal(2, alta.dtg_solicitudes.Rows.Count)
                     End Sub)
-        Assert.Equal("2", bd().consulta_string("SELECT id_solicitud_altabaja FROM cptcn_altasbajas_solicitud WHERE f_eliminar IS NOT NULL", "id_solicitud_altabaja"))
+        Assert.Equal("2,3,4", bd().consulta_string("SELECT GROUP_CONCAT(id_solicitud_altabaja ORDER BY id_solicitud_altabaja) as v FROM cptcn_altasbajas_solicitud WHERE f_eliminar IS NOT NULL", "v"))
     End Sub
 
     <Fact>
