@@ -290,8 +290,8 @@ Partial Public Class Alta
         ' Must run before tb_naf is read below. With ck_nuevo_NAF checked it clears tb_naf, so
         ' both the duplicate check and the saved row see an empty NAF.
         Dim datos_empleado_correctos As Boolean = Me.datos_empleado_correctos()
-        ' Evaluated before any message is shown, so a tb_puestos without a space and a "{" throws
-        ' here even when the employee data is wrong.
+        ' Evaluated before any message is shown; a tb_puestos without a space and a "{" makes it
+        ' False.
         Dim datos_alta_empleado As Boolean = Me.datos_alta_empleado()
 
         Dim cod_empleado As String = ""
@@ -440,6 +440,12 @@ IFNULL(e.grupo_categoria,'')), '}') as cod FROM excel_puestos_solvirel as e WHER
             Exit Sub
         End If
 
+        ' datos_alta below reads the position the way datos_alta_empleado checks it.
+        If Not Me.datos_alta_empleado() Then
+            MsgBox("Los datos del empleado relativos al alta no son correctos. Por favor revisalos. Proceso cancelado")
+            Exit Sub
+        End If
+
         Dim dt As New DataTable
 
         ' Updates only when exactly one row is selected. With none or several, nothing happens and
@@ -577,7 +583,8 @@ WHERE f_eliminar IS NULL AND id_solicitud_altabaja = " & id_solicitud, "revision
     End Function
 
     ''' <summary>
-    ''' True if any grid row matches: by code when cod_empleado is numeric, otherwise by NIF or NAF.
+    ''' True if any grid row matches: by code when cod_empleado is numeric, otherwise by NIF or by a
+    ''' NAF that is not empty.
     ''' Rows without a code compare as "-1". With all three keys empty it returns False without
     ''' scanning.
     ''' </summary>
@@ -600,7 +607,7 @@ WHERE f_eliminar IS NULL AND id_solicitud_altabaja = " & id_solicitud, "revision
                     End If
                 Else
 
-                    If nif = dtg_empleados.Rows(row.Index).Cells("nif").Value Or naf = dtg_empleados.Rows(row.Index).Cells("naf").Value Then
+                    If nif = dtg_empleados.Rows(row.Index).Cells("nif").Value.ToString Or (naf <> "" AndAlso naf = dtg_empleados.Rows(row.Index).Cells("naf").Value.ToString) Then
                         resultado = True
                     End If
 
@@ -618,15 +625,16 @@ WHERE f_eliminar IS NULL AND id_solicitud_altabaja = " & id_solicitud, "revision
         Dim resultado As Boolean = False
 
         Dim f_alta_baja As String = dtp_f_alta.Value.ToString("yyyy-MM-dd")
-        Dim categoria As String = tb_puestos.Text.Substring(tb_puestos.Text.IndexOf(" ") + 1, tb_puestos.Text.IndexOf("{") - tb_puestos.Text.IndexOf(" ") - 1) & tb_puestos.Text.Substring(0, tb_puestos.Text.IndexOf(" "))
+        ' A position that is not a picked "(012) Peón {…}" entry leaves categoria empty.
+        Dim categoria As String = If(tb_puestos.Text.IndexOf(" ") >= 0 AndAlso tb_puestos.Text.IndexOf("{") > tb_puestos.Text.IndexOf(" "), tb_puestos.Text.Substring(tb_puestos.Text.IndexOf(" ") + 1, tb_puestos.Text.IndexOf("{") - tb_puestos.Text.IndexOf(" ") - 1) & tb_puestos.Text.Substring(0, tb_puestos.Text.IndexOf(" ")), "")
         Dim grupo_cotizacion As String = tb_gc.Text
         Dim jornada As String = tb_tc.Text
         Dim duracion As String = tb_duracion.Text
         Dim condiciones As String = tb_condiciones.Text
         Dim observaciones As String = tb_observaciones.Text
 
-        ' f_alta_baja comes from a DateTimePicker and categoria always holds at least the code
-        ' part, so in practice only tb_gc and tb_tc decide the result.
+        ' f_alta_baja comes from a DateTimePicker, so in practice tb_puestos, tb_gc and tb_tc decide
+        ' the result.
         If Not f_alta_baja = "" And Not categoria = "" And Not grupo_cotizacion = "" And Not jornada = "" Then
             resultado = True
         End If

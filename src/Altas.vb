@@ -88,6 +88,8 @@ WHERE d.f_eliminar IS NULL AND d.id_solicitud_altabaja = " & id_solicitud_altaba
 
 
     Private Sub dtg_empleados_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dtg_empleados.CellDoubleClick
+        ' A double-click on the header row gives index -1.
+        If e.RowIndex < 0 Then Exit Sub
         Dim consultas_captador As New ConsultasCaptador(id_asunto_, _auth_id, id_cliente_)
         Dim dtg As New DataGridView
         dtg = sender
@@ -116,11 +118,12 @@ WHERE d.id_dato_solicitud_altabaja = @id_dato_solicitud_altabaja", "id_puesto")
         tb_nombre_empleado.Text = nombre_completo
         tb_nif.Text = nif
         tb_naf.Text = naf
-        dtp_f_nacimiento.Value = fecha_nacimiento
+        ' An empty date leaves its picker as it was.
+        If fecha_nacimiento <> "" Then dtp_f_nacimiento.Value = fecha_nacimiento
         ' Short format makes the loaded hire date visible in the picker.
         dtp_f_alta.Format = DateTimePickerFormat.Short
         dtp_f_alta.CustomFormat = False
-        dtp_f_alta.Value = fecha_alta_baja
+        If fecha_alta_baja <> "" Then dtp_f_alta.Value = fecha_alta_baja
         tb_puestos.ResetText()
         tb_puestos.Text = puestos
         tb_gc.Text = grupo_cotizacion

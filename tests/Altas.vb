@@ -134,14 +134,16 @@ Public Class Altas
     <Fact>
     Sub A8_editar_una_fila_la_guarda_como_nueva_version()
         en_pantalla(Sub()
+                        bd().ejecutar_update("UPDATE empleados SET f_nacimiento = NULL WHERE cod_empleado = 301")
                         Dim alta = solicitud_con_empleado(200)
                         doble_clic(alta.dtg_empleados, 0)
                         Assert.Equal("000301", alta.tb_codigo_empleado.Text)
                         Assert.Equal("401", alta.tb_tc.Text)
                         Assert.Equal({"(007) Peón {Obra, General, B}"}, alta.lbx_puestos.Items.Cast(Of String))
+                        alta.dtg_empleados.Rows(0).Selected = True
+                        Assert.Equal({"Los datos del empleado relativos al alta no son correctos. Por favor revisalos. Proceso cancelado"}, pulsar(alta.bt_actualizar_empleado))
                         elegir(alta.tb_puestos, alta.lbx_puestos, "007")
                         alta.tb_tc.Text = "502"
-                        alta.dtg_empleados.Rows(0).Selected = True
                         Assert.Equal({"Se ha modificado el empleado indicado"}, pulsar(alta.bt_actualizar_empleado))
                         Assert.Equal(1, alta.dtg_empleados.Rows.Count)
                         Assert.Equal("502", alta.dtg_empleados.Rows(0).Cells("TC").Value)

@@ -51,12 +51,18 @@ Public Class Reglas
                         preparar_empleado(alta, "obrero", "albañil")
                         alta.tb_gc.Text = ""
                         Assert.Equal("Los datos del empleado relativos al alta no son correctos. Por favor revisalos. Proceso cancelado", intentar(alta))
-
-                        alta.bt_empleado_sin_codigo.PerformClick()
-                        elegir(alta.tb_puestos, alta.lbx_puestos, "peón")
                         alta.tb_gc.Text = "10"
-                        alta.tb_tc.Text = "401"
-                        alta.tb_nif.Text = "99999999R"
+                        alta.tb_puestos.Text = "albañil"
+                        Assert.Equal("Los datos del empleado relativos al alta no son correctos. Por favor revisalos. Proceso cancelado", intentar(alta))
+
+                        Dim sin_codigo = Sub(nif As String)
+                                             alta.bt_empleado_sin_codigo.PerformClick()
+                                             elegir(alta.tb_puestos, alta.lbx_puestos, "peón")
+                                             alta.tb_gc.Text = "10"
+                                             alta.tb_tc.Text = "401"
+                                             alta.tb_nif.Text = nif
+                                         End Sub
+                        sin_codigo("99999999R")
                         Assert.Equal("Los datos del empleado no son correctos. Por favor revisalos. Proceso cancelado", intentar(alta))
                         alta.tb_nombre_empleado.Text = "NUEVA, PERSONA"
                         alta.ck_nuevo_NAF.Checked = True
@@ -64,12 +70,21 @@ Public Class Reglas
                         Assert.Equal(1, alta.dtg_empleados.Rows.Count)
                         Assert.Equal("Está seguro de la categoria con que va a dar de alta al empleado / Se ha añadido un empleado a la solicitud de alta", intentar(alta, DialogResult.Yes))
                         Assert.Equal("NUEVA, PERSONA", alta.dtg_empleados.Rows.Cast(Of DataGridViewRow).Last.Cells("nombre").Value)
+                        ' A second one who waits for a new NAF, and one with a NAF: the empty NAF is no match.
+                        sin_codigo("88888888Y")
+                        alta.tb_nombre_empleado.Text = "OTRA, PERSONA"
+                        alta.ck_nuevo_NAF.Checked = True
+                        Assert.EndsWith("Se ha añadido un empleado a la solicitud de alta", intentar(alta, DialogResult.Yes))
+                        sin_codigo("77777777B")
+                        alta.tb_nombre_empleado.Text = "TERCERA, PERSONA"
+                        alta.tb_naf.Text = "281234567890"
+                        Assert.EndsWith("Se ha añadido un empleado a la solicitud de alta", intentar(alta, DialogResult.Yes))
 
                         bd().ejecutar_update("UPDATE cptcn_altasbajas_solicitud_estados SET id_tipodeestado = 2")
                         preparar_empleado(alta, "obrero", "albañil")
                         Assert.Equal("El estado de la solicitud no permite su modificación. Proceso cancelado", intentar(alta))
                     End Sub)
-        Assert.Equal("2", bd().consulta_string("SELECT COUNT(*) as n FROM cptcn_altasbajas_solicitud_datos", "n"))
+        Assert.Equal("4", bd().consulta_string("SELECT COUNT(*) as n FROM cptcn_altasbajas_solicitud_datos", "n"))
     End Sub
 
     <Fact>
