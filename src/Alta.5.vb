@@ -265,8 +265,8 @@ Partial Public Class Alta
                 'me toca cancelar todo
                 '---Ha habido error al enviarlo, tengo que cancelar el proceso y volver a dejarlo como estaba
                 MsgBox("No se ha podido enviar la comunicación por email, puede haber un problema de servidor de correo, pongase en contacto con el departamento de desarrollo. Proceso cancelado")
-                'e_tramitar, f_eliminar, f_ok_vb a Null y ok_vb a 0
-                respuesta_consulta = consultas_captador.ejecutar_update("UPDATE cptcn_altasbajas_solicitud_autorizacion SET e_tramitar = Null, f_eliminar = Null, f_ok_vb = Null, ok_vb = '0' WHERE id_autorizacion_solicitud_altabaja = " & id_autorizacion_solicitud_altabaja)
+                'e_tramitar, f_eliminar, f_ok_autorizacion a Null y ok_direccion a 0
+                respuesta_consulta = consultas_captador.ejecutar_update("UPDATE cptcn_altasbajas_solicitud_autorizacion SET e_tramitar = Null, f_eliminar = Null, f_ok_autorizacion = Null, ok_direccion = '0' WHERE id_autorizacion_solicitud_altabaja = " & id_autorizacion_solicitud_altabaja)
                 Exit Sub
             End If
 

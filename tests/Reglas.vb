@@ -114,11 +114,15 @@ Public Class Reglas
                     End Sub)
     End Sub
 
+    Const error_correo As String = "No se ha podido enviar la comunicación por email, puede haber un problema de servidor de correo, pongase en contacto con el departamento de desarrollo. Proceso cancelado"
+
     <Fact>
     Sub si_el_correo_falla_la_solicitud_y_la_anulacion_vuelven_atras()
-        Dim error_correo = "No se ha podido enviar la comunicación por email, puede haber un problema de servidor de correo, pongase en contacto con el departamento de desarrollo. Proceso cancelado"
         en_pantalla(Sub()
                         Dim alta = solicitud_con_empleado(200)
+                        ' The annulled row is then this second one (id 2), not the row 1 that a rows-affected count names.
+                        preparar_empleado(alta, "obrero", "albañil")
+                        pulsar(alta.bt_añadir_empleado)
                         bd().ejecutar_update("UPDATE cptcn_altasbajas_email_destinatarios SET f_eliminar = Now()")
                         Assert.Equal({error_correo}, pulsar(alta.bt_solicitar_vb))
                         Assert.Equal(1, estado())
@@ -140,6 +144,20 @@ Public Class Reglas
                         Assert.Equal(6, estado())
                     End Sub)
         Assert.Equal("0", bd().consulta_string("SELECT COUNT(*) as n FROM cptcn_altasbajas_solicitud_datos WHERE f_anular IS NOT NULL OR f_eliminar IS NOT NULL OR observaciones <> ''", "n"))
+    End Sub
+
+    <Fact>
+    Sub si_el_correo_falla_el_codigo_de_autorizacion_no_queda_aceptado()
+        en_pantalla(Sub()
+                        Dim alta = solicitud_con_empleado(100)
+                        Aprobacion.hasta_estado_3(alta)
+                        pulsar(alta.bt_solicitar_autorizacion)
+                        bd().ejecutar_update("UPDATE cptcn_altasbajas_email_destinatarios SET f_eliminar = Now()")
+                        alta.tb_codigo_autorizacion.Text = autorizacion("codigo_direccion")
+                        Assert.Equal({error_correo}, pulsar(alta.bt_codigo_autorizacion))
+                    End Sub)
+        Assert.Equal(4, estado())
+        Assert.Equal("1 0 ", autorizacion("CONCAT(ok_vb, ' ', ok_direccion, ' ', IFNULL(f_ok_autorizacion, ''))"))
     End Sub
 
 End Class
