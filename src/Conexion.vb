@@ -69,14 +69,14 @@ Public Class Conexion
 
     Public Function ultimo_id(tabla As String) As Long
         Dim resultado As MySqlDataReader
-        Dim comando As MySqlCommand = montadorSentencia("select auto_increment from information_schema.tables where TABLE_SCHEMA='intranet' and TABLE_NAME=@tabla")
+        Dim comando As MySqlCommand = montadorSentencia("select LAST_INSERT_ID() as auto_increment from information_schema.tables where TABLE_SCHEMA='intranet' and TABLE_NAME=@tabla")
         comando.Parameters.AddWithValue("@tabla", tabla)
         resultado = comando.ExecuteReader()
         Dim siguiente_clave As Long
         While resultado.Read
-            ' auto_increment holds the next value to be assigned: 42 gives 41. If the table is not
-            ' found, 0 is returned.
-            siguiente_clave = Long.Parse(resultado.GetString("auto_increment")) - 1
+            ' The key of this connection's last insert, whatever other sessions insert. If the table
+            ' is not found, 0 is returned.
+            siguiente_clave = Long.Parse(resultado.GetString("auto_increment"))
             Exit While
         End While
         resultado.Close()
