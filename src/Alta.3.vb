@@ -33,12 +33,11 @@ Partial Public Class Alta
                     ' for example "X (007)", so id_dato can take the id back out of it.
                     Dim nombre = con.consulta_string("SELECT concat(puesto_solvirel, ' (', LPAD(id_puesto, 3, '0'), ')') as puesto_solvirel FROM excel_empleados_categoria_superior WHERE id_empleado = " & id, "puesto_solvirel")
                     Dim id_puesto As Integer = -1
-                    ' If the employee has no position, categoria_doraemon keeps the value from the
-                    ' previous selection.
+                    ' If the employee has no position, categoria_doraemon goes back to -1.
                     If Not nombre = "" Then
                         id_puesto = con.id_dato(nombre)
-                        categoria_doraemon = id_puesto
                     End If
+                    categoria_doraemon = id_puesto
                 Next
                 tb_nombre_empleado.Enabled = False
                 tb_nif.Enabled = False
@@ -148,7 +147,7 @@ Partial Public Class Alta
 
 
         ' The list is sorted by state id, then newest first, and is capped at 500 rows.
-        dt = con.consulta_datatable("SELECT DISTINCT concat(LPAD(s.id_solicitud_altabaja, 5, '0') , '-', year(now())) as codigo, s.f_crear as fecha, t.cod_tipodeestado as `estado`, cc.centro_cotizacion, 
+        dt = con.consulta_datatable("SELECT DISTINCT concat(LPAD(s.id_solicitud_altabaja, 5, '0') , '-', year(s.f_crear)) as codigo, s.f_crear as fecha, t.cod_tipodeestado as `estado`, cc.centro_cotizacion, 
 s.id_solicitud_altabaja as id FROM cptcn_altasbajas_solicitud as s 
 LEFT JOIN cptcn_altasbajas_solicitud_estados as e on e.id_solicitud_altabaja=s.id_solicitud_altabaja and e.f_eliminar IS NULL
 LEFT JOIN centros_cotizacion as cc on cc.id_centro_cotizacion=s.id_centro_cotizacion 
@@ -257,7 +256,7 @@ WHERE d.f_eliminar IS NULL AND d.id_solicitud_altabaja = @id_solicitud_altabaja 
         dt = con.consulta_datatable("SELECT DISTINCT concat(LPAD(s.id_solicitud_altabaja, 5, '0') , '-', year(s.f_crear)) as codigo, s.f_crear as fecha, e.id_tipodeestado, t.cod_tipodeestado as estado, 
 cc.centro_cotizacion, s.id_centro_cotizacion,  UPPER(CONCAT(p.apellidos, ', ', p.nombre)) AS nombre_completo, s.e_crear, MAX(r.revision) as revision FROM cptcn_altasbajas_solicitud as s 
 LEFT JOIN cptcn_altasbajas_solicitud_estados as e on e.id_solicitud_altabaja=s.id_solicitud_altabaja and e.f_eliminar IS NULL
-LEFT JOIN cptcn_altasbajas_solicitud_revisiones as r on r.id_solicitud_altabaja=s.id_solicitud_altabaja and e.f_eliminar IS NULL
+LEFT JOIN cptcn_altasbajas_solicitud_revisiones as r on r.id_solicitud_altabaja=s.id_solicitud_altabaja and r.f_eliminar IS NULL
 LEFT JOIN centros_cotizacion as cc on cc.id_centro_cotizacion=s.id_centro_cotizacion 
 LEFT JOIN empleados as p on p.cod_empleado=s.e_crear 
 LEFT JOIN cptcn_altasbajas_tiposdeestados as t on t.id_tipodeestado=e.id_tipodeestado WHERE s.f_eliminar IS NULL AND s.id_solicitud_altabaja = " & cod_solicitud & " LIMIT 1")

@@ -80,9 +80,8 @@ Partial Public Class Alta
             Else
 
                 Dim reenvio = e_mail.enviar(2, -1, id_solicitud_altabaja, codigo_vb_introducido, ruta_excel, 0, list_cc)
-                ' This overwrites the result of the first send, so only the second send decides
-                ' whether to roll back.
-                reenvio = e_mail.enviar(3, -1, id_solicitud_altabaja, codigo_vb_introducido, ruta_excel, 0, list_cc)
+                ' The second send goes only after the first, so a failure of either rolls back.
+                If reenvio <> 0 Then reenvio = e_mail.enviar(3, -1, id_solicitud_altabaja, codigo_vb_introducido, ruta_excel, 0, list_cc)
 
                 If reenvio = 0 Then
                     'me toca cancelar todo
@@ -156,7 +155,7 @@ Partial Public Class Alta
             Exit Sub
         End If
 
-        Dim Autorizacion_direccion As New Autorizacion_direccion
+        Dim Autorizacion_direccion As Autorizacion_direccion
         Autorizacion_direccion = New Autorizacion_direccion With {.FormBorderStyle = FormBorderStyle.None}
         Autorizacion_direccion._auth_id = _auth_id
         Autorizacion_direccion._permisos = _permisos
@@ -172,6 +171,7 @@ Partial Public Class Alta
         Autorizacion_direccion.ShowDialog()
 
         Dim codigo_direccion As String = Autorizacion_direccion.codigo_vb
+        Autorizacion_direccion.Dispose()
 
         ' "0" means the dialog produced no code. Nothing has been stored yet, so the handler exits
         ' without changing the state.
@@ -463,9 +463,9 @@ Partial Public Class Alta
         End If
 
 
-        ' For request 42 with previous revision 0 this shows "00042-" plus the current year plus "
-        ' Rev 1". The year comes from the clock, not from the request.
-        tb_codigo.Text = (Format(id_solicitud_altabaja, "00000") & "-" & Year(Now) & " Rev " & CDbl(ultima_revision) + 1)
+        ' For request 42 with previous revision 0 this shows "00042-" plus the year the request was
+        ' created plus " Rev 1".
+        tb_codigo.Text = (Format(id_solicitud_altabaja, "00000") & "-" & cons.consulta_string("SELECT YEAR(f_crear) AS anio FROM cptcn_altasbajas_solicitud WHERE id_solicitud_altabaja = @p0", "anio", id_solicitud_altabaja) & " Rev " & CDbl(ultima_revision) + 1)
         ' The Tag is set again so it keeps the plain numeric id that every handler parses,
         ' whatever text is shown.
         tb_codigo.Tag = id_solicitud_altabaja

@@ -155,6 +155,7 @@ WHERE a.id_solicitud_altabaja = " & id_solicitud_altabaja & " AND a.f_eliminar I
             If Not ctrl.Name = "lb_concopia" Then ' sería el label que pone "Correo de Concopia"
                 Dim lbl As Label = ctrl
                 tlp_concopia.Controls.Remove(lbl)
+                lbl.Dispose()
             End If
         Next
 

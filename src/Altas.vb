@@ -70,8 +70,8 @@ WHERE d.f_eliminar IS NULL AND d.id_solicitud_altabaja = " & id_solicitud_altaba
 
     Private Sub tb_codigo_vb_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles tb_codigo_vb.KeyPress
         ' Only digit keys are accepted, and only while the box holds at most 3 characters. So
-        ' "123" takes a fourth digit, and "1234" takes no more keys.
-        If Not IsNumeric(e.KeyChar) Or sender.TextLength > 3 Then
+        ' "123" takes a fourth digit, and "1234" takes no more digits. Backspace always goes through.
+        If e.KeyChar <> ControlChars.Back And (Not IsNumeric(e.KeyChar) Or sender.TextLength > 3) Then
             e.Handled = True
         End If
     End Sub
@@ -81,7 +81,7 @@ WHERE d.f_eliminar IS NULL AND d.id_solicitud_altabaja = " & id_solicitud_altaba
     ''' Same rule as tb_codigo_vb: digits only, up to four characters.
     ''' </summary>
     Private Sub tb_codigo_autorizacion_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles tb_codigo_autorizacion.KeyPress
-        If Not IsNumeric(e.KeyChar) Or sender.TextLength > 3 Then
+        If e.KeyChar <> ControlChars.Back And (Not IsNumeric(e.KeyChar) Or sender.TextLength > 3) Then
             e.Handled = True
         End If
     End Sub

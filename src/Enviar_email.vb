@@ -34,7 +34,7 @@ Public Class Enviar_email
                 For Each direccion In list_cc
                     mensaje.CC.Add(direccion)
                 Next
-                Dim solicitud As String = Format(id_solicitud, "00000") & "-" & Year(Now)
+                Dim solicitud As String = Format(id_solicitud, "00000") & "-" & c.consulta_string("SELECT YEAR(f_crear) AS anio FROM cptcn_altasbajas_solicitud WHERE id_solicitud_altabaja = @p0", "anio", id_solicitud)
                 mensaje.Subject = If(anular = 1, "ANULACIÓN - ", "") & asuntos(modo) & " - Solicitud de alta " & solicitud
                 mensaje.Body = "Solicitud de alta " & solicitud & If(anular = 1, vbNewLine & "Se anula el alta de un empleado.", "") &
                     If(codigo <> "-1", vbNewLine & "Código: " & codigo, "")
