@@ -3,26 +3,18 @@ Partial Public Class Alta
 
     Private Sub no_adjuntar_documento(sender As ToolStripMenuItem, e As EventArgs)
         Dim form_adj As New Enviar_email(id_asunto_, _auth_id, id_cliente_, _permisos_cptcn)
-        Dim adj As Boolean
-        Dim sendr = New ToolStripMenuItem
-        sendr = sender
-        Dim old_form = New Form
-        old_form = Me.FindForm
-        adj = form_adj.adjuntar_documento(old_form, sendr)
-        Dim color_adj As Boolean = form_adj.color_documentos_adjuntos(old_form)
+        Dim old_form = Me.FindForm
+        form_adj.adjuntar_documento(old_form, sender)
+        form_adj.color_documentos_adjuntos(old_form)
     End Sub
 
     Private Sub tb_codigo_empleado_TextChanged(sender As Object, e As EventArgs) Handles tb_codigo_empleado.TextChanged
         Dim form_adj As New Enviar_email(id_asunto_, _auth_id, id_cliente_, _permisos_cptcn)
-        Dim adj As Boolean
-        Dim old_form = New Form
-        old_form = Me.FindForm
-        adj = form_adj.color_documentos_adjuntos(old_form)
+        form_adj.color_documentos_adjuntos(Me.FindForm)
     End Sub
 
     Private Sub dtp_f_alta_ValueChanged(sender As Object, e As EventArgs) Handles dtp_f_alta.ValueChanged
-        Dim dtp = New DateTimePicker
-        dtp = CType(sender, DateTimePicker)
+        Dim dtp = CType(sender, DateTimePicker)
         dtp.Format = DateTimePickerFormat.Short
         dtp_f_alta.CustomFormat = False
     End Sub
@@ -63,7 +55,7 @@ WHERE a.id_solicitud_altabaja = " & id_solicitud_altabaja & " AND a.f_eliminar I
 
                     Dim Observaciones As String = dtg_empleados.Rows(fila.Index).Cells("Observaciones").Value & ""
                     Dim texto As String = Observaciones & " ANULACION por Empleado con cod_empleado: " & _auth_id & " en fecha y hora " & Now
-                    Dim filas_anuladas As Integer = bd.ejecutar_update("UPDATE cptcn_altasbajas_solicitud_datos SET e_anular = " & _auth_id & ", f_anular = Now(), observaciones = '" & texto.Replace("\", "\\").Replace("'", "''") & "' " & vbCrLf &
+                    bd.ejecutar_update("UPDATE cptcn_altasbajas_solicitud_datos SET e_anular = " & _auth_id & ", f_anular = Now(), observaciones = '" & texto.Replace("\", "\\").Replace("'", "''") & "' " & vbCrLf &
                                                               "WHERE id_dato_solicitud_altabaja = " & id_solicitud_altabaja_dato)
                     Dim resultado As Long = envio_email.enviar(4, 1, id_solicitud_altabaja, -1, adjuntos, 1, list_cc)
                     If resultado = 0 Then
@@ -74,7 +66,7 @@ WHERE a.id_solicitud_altabaja = " & id_solicitud_altabaja & " AND a.f_eliminar I
                     End If
 
                     texto_estado = 7
-                    Dim id_act = cambiar_estado_solicitud(texto_estado)
+                    cambiar_estado_solicitud(texto_estado)
                     tb_estado.Tag = texto_estado
                     tb_estado.Text = bd.texto_estado(texto_estado)
 
@@ -118,12 +110,12 @@ WHERE a.id_solicitud_altabaja = " & id_solicitud_altabaja & " AND a.f_eliminar I
             tabla.Columns.Add("e_crear")
             tabla.Rows.Add(txt, id_solicitud_altabaja, Now, _auth_id)
 
-            Dim res As Integer = bd.insert_tabla(tabla, "cptcn_altasbajas_email_concopia")
+            bd.insert_tabla(tabla, "cptcn_altasbajas_email_concopia")
         Else
             MsgBox("El destinatario ya está introducido")
         End If
 
-        Dim code = pintar_concopia()
+        pintar_concopia()
     End Sub
 
     Private Sub bt_quitar_concopia(sender As Object, e As EventArgs)
@@ -131,8 +123,7 @@ WHERE a.id_solicitud_altabaja = " & id_solicitud_altabaja & " AND a.f_eliminar I
 
         Dim id_solicitud_altabaja As Integer = Integer.Parse(tb_codigo.Tag)
 
-        Dim sendr As New Label
-        sendr = CType(sender, Label)
+        Dim sendr As Label = CType(sender, Label)
 
         For i = list_cc.Count - 1 To 0 Step -1
             Dim item As String = list_cc(i)
@@ -143,7 +134,7 @@ WHERE a.id_solicitud_altabaja = " & id_solicitud_altabaja & " AND a.f_eliminar I
             End If
         Next
 
-        Dim code = pintar_concopia()
+        pintar_concopia()
     End Sub
 
     Public Function pintar_concopia() As Integer
@@ -151,9 +142,8 @@ WHERE a.id_solicitud_altabaja = " & id_solicitud_altabaja & " AND a.f_eliminar I
         Dim form_func As New SeleccionPersonal(id_asunto_, _auth_id, id_cliente_, _permisos_cptcn)
         Dim return_code As Integer = -1
 
-        For Each ctrl As Control In bd.ObtenerControles(Of Label)(tlp_concopia)
-            If Not ctrl.Name = "lb_concopia" Then ' sería el label que pone "Correo de Concopia"
-                Dim lbl As Label = ctrl
+        For Each lbl As Label In bd.ObtenerControles(Of Label)(tlp_concopia)
+            If Not lbl.Name = "lb_concopia" Then ' sería el label que pone "Correo de Concopia"
                 tlp_concopia.Controls.Remove(lbl)
                 lbl.Dispose()
             End If
@@ -162,8 +152,7 @@ WHERE a.id_solicitud_altabaja = " & id_solicitud_altabaja & " AND a.f_eliminar I
         Dim col_adjuntos = 1
         Dim row_adjuntos = 1
         For Each item In list_cc
-            Dim lb_item As New Label
-            lb_item = CType(form_func.crear_cuadro_herramienta(4, item, item, col_adjuntos & "_" & row_adjuntos, 1), Label) 'crea datalabel
+            Dim lb_item As Label = CType(form_func.crear_cuadro_herramienta(4, item, item, col_adjuntos & "_" & row_adjuntos, 1), Label) 'crea datalabel
             lb_item.BorderStyle = BorderStyle.Fixed3D
             AddHandler lb_item.DoubleClick, AddressOf bt_quitar_concopia
             tlp_concopia.Controls.Add(lb_item, col_adjuntos, row_adjuntos)

@@ -36,10 +36,6 @@ Partial Public Class Alta
             Exit Sub
         End If
 
-        Dim respuesta_consulta As Integer
-
-
-
         ' The entered text is trimmed and must match the stored codigo_vb exactly. Comparison is
         ' case-sensitive.
         If codigo_vb_introducido = codigo_vb_buscado Then
@@ -47,7 +43,7 @@ Partial Public Class Alta
 
             ' The approval is written before the email is sent. If sending fails, the update in
             ' the rollback branch below has to undo these fields.
-            respuesta_consulta = consultas_captador.ejecutar_update("UPDATE cptcn_altasbajas_solicitud_autorizacion SET f_ok_vb = Now(), ok_vb = '1' WHERE id_autorizacion_solicitud_altabaja = " & id_autorizacion_solicitud_altabaja)
+            consultas_captador.ejecutar_update("UPDATE cptcn_altasbajas_solicitud_autorizacion SET f_ok_vb = Now(), ok_vb = '1' WHERE id_autorizacion_solicitud_altabaja = " & id_autorizacion_solicitud_altabaja)
 
             If gestionar_gestor = True Then
 
@@ -60,14 +56,14 @@ Partial Public Class Alta
                     '---Ha habido error al enviarlo, tengo que cancelar el proceso y volver a dejarlo como estaba
                     MsgBox("No se ha podido enviar la comunicación por email, puede haber un problema de servidor de correo, pongase en contacto con el departamento de desarrollo. Proceso cancelado")
                     'e_tramitar, f_eliminar, f_ok_vb a Null y ok_vb a 0
-                    respuesta_consulta = consultas_captador.ejecutar_update("UPDATE cptcn_altasbajas_solicitud_autorizacion SET e_tramitar = Null, f_eliminar = Null, f_ok_vb = Null, ok_vb = '0' WHERE id_autorizacion_solicitud_altabaja = " & id_autorizacion_solicitud_altabaja)
+                    consultas_captador.ejecutar_update("UPDATE cptcn_altasbajas_solicitud_autorizacion SET e_tramitar = Null, f_eliminar = Null, f_ok_vb = Null, ok_vb = '0' WHERE id_autorizacion_solicitud_altabaja = " & id_autorizacion_solicitud_altabaja)
                     Exit Sub
                 End If
 
                 'se ha completado solicitud de nuevas altas con exito, se cambia el estado a 3
                 Dim id_tipodeestado = 3
 
-                Dim id_estado_solicitud_altabaja = cambiar_estado_solicitud(id_tipodeestado)
+                cambiar_estado_solicitud(id_tipodeestado)
 
                 tb_estado.Tag = id_tipodeestado
                 tb_estado.Text = consultas_captador.texto_estado(id_tipodeestado)
@@ -88,13 +84,13 @@ Partial Public Class Alta
                     '---Ha habido error al enviarlo, tengo que cancelar el proceso y volver a dejarlo como estaba
                     MsgBox("No se ha podido enviar la comunicación por email, puede haber un problema de servidor de correo, pongase en contacto con el departamento de desarrollo. Proceso cancelado")
                     'e_tramitar, f_eliminar, f_ok_vb a Null y ok_vb a 0
-                    respuesta_consulta = consultas_captador.ejecutar_update("UPDATE cptcn_altasbajas_solicitud_autorizacion SET e_tramitar = Null, f_eliminar = Null, f_ok_vb = Null, ok_vb = '0' WHERE id_autorizacion_solicitud_altabaja = " & id_autorizacion_solicitud_altabaja)
+                    consultas_captador.ejecutar_update("UPDATE cptcn_altasbajas_solicitud_autorizacion SET e_tramitar = Null, f_eliminar = Null, f_ok_vb = Null, ok_vb = '0' WHERE id_autorizacion_solicitud_altabaja = " & id_autorizacion_solicitud_altabaja)
                     Exit Sub
                 End If
 
                 Dim id_tipodeestado = 5
 
-                Dim id_estado_solicitud_altabaja = cambiar_estado_solicitud(id_tipodeestado)
+                cambiar_estado_solicitud(id_tipodeestado)
 
                 tb_estado.Tag = id_tipodeestado
                 tb_estado.Text = consultas_captador.texto_estado(id_tipodeestado)
@@ -109,11 +105,11 @@ Partial Public Class Alta
 
         Else
             'el codigo_vb no corresponde con la base de datos, se genera una revisión para que pueda modificar lo que necesario y poder rechazarle la nueva alta/baja
-            respuesta_consulta = consultas_captador.ejecutar_update("UPDATE cptcn_altasbajas_solicitud_autorizacion SET e_tramitar = Null, f_eliminar = Null, f_ok_vb = Null, ok_vb = '0' WHERE id_autorizacion_solicitud_altabaja = " & id_autorizacion_solicitud_altabaja)
+            consultas_captador.ejecutar_update("UPDATE cptcn_altasbajas_solicitud_autorizacion SET e_tramitar = Null, f_eliminar = Null, f_ok_vb = Null, ok_vb = '0' WHERE id_autorizacion_solicitud_altabaja = " & id_autorizacion_solicitud_altabaja)
             'dejamos la solicitud de alta/baja en estado 1
             Dim id_tipodeestado = 1
 
-            Dim id_estado_solicitud_altabaja = cambiar_estado_solicitud(id_tipodeestado)
+            cambiar_estado_solicitud(id_tipodeestado)
 
             tb_estado.Tag = id_tipodeestado
             tb_estado.Text = consultas_captador.texto_estado(id_tipodeestado)
@@ -124,7 +120,7 @@ Partial Public Class Alta
 
             ' The revision is created after the state change, so the code text shown reflects the
             ' new revision number.
-            Dim newRevision As Integer = crear_revision(id_solicitud_altabaja)
+            crear_revision(id_solicitud_altabaja)
             MsgBox("Lo siento, su solicitud de nuevas altas no es correcta, se ha generado una revisión. Proceda a modificar los datos y vuelva a tramitarla.")
 
         End If
@@ -220,7 +216,7 @@ Partial Public Class Alta
         'se ha completado solicitud de nuevas altas con exito, se cambia el estado a 4
         Dim id_tipodeestado_ = 4
 
-        Dim id_estado_solicitud_altabaja_ = cambiar_estado_solicitud(id_tipodeestado_)
+        cambiar_estado_solicitud(id_tipodeestado_)
 
         tb_estado.Tag = id_tipodeestado_
         tb_estado.Text = consultas_captador.texto_estado(id_tipodeestado_)
@@ -251,14 +247,12 @@ Partial Public Class Alta
             Exit Sub
         End If
 
-        Dim respuesta_consulta As Integer
-
         ' Unlike the VB code, this entered text is not trimmed, so leading or trailing spaces make
         ' it fail the comparison.
         If codigo_direccion_introducido = codigo_direccion_buscado Then
 
 
-            respuesta_consulta = consultas_captador.ejecutar_update("UPDATE cptcn_altasbajas_solicitud_autorizacion SET f_ok_autorizacion = Now(), ok_direccion = '1' WHERE id_autorizacion_solicitud_altabaja = " & id_autorizacion_solicitud_altabaja)
+            consultas_captador.ejecutar_update("UPDATE cptcn_altasbajas_solicitud_autorizacion SET f_ok_autorizacion = Now(), ok_direccion = '1' WHERE id_autorizacion_solicitud_altabaja = " & id_autorizacion_solicitud_altabaja)
 
             Dim reenvio = enviar_email.enviar(3, -1, id_solicitud_altabaja, -1, ruta_excel, 0, list_cc)
             If reenvio = 0 Then
@@ -266,14 +260,14 @@ Partial Public Class Alta
                 '---Ha habido error al enviarlo, tengo que cancelar el proceso y volver a dejarlo como estaba
                 MsgBox("No se ha podido enviar la comunicación por email, puede haber un problema de servidor de correo, pongase en contacto con el departamento de desarrollo. Proceso cancelado")
                 'e_tramitar, f_eliminar, f_ok_autorizacion a Null y ok_direccion a 0
-                respuesta_consulta = consultas_captador.ejecutar_update("UPDATE cptcn_altasbajas_solicitud_autorizacion SET e_tramitar = Null, f_eliminar = Null, f_ok_autorizacion = Null, ok_direccion = '0' WHERE id_autorizacion_solicitud_altabaja = " & id_autorizacion_solicitud_altabaja)
+                consultas_captador.ejecutar_update("UPDATE cptcn_altasbajas_solicitud_autorizacion SET e_tramitar = Null, f_eliminar = Null, f_ok_autorizacion = Null, ok_direccion = '0' WHERE id_autorizacion_solicitud_altabaja = " & id_autorizacion_solicitud_altabaja)
                 Exit Sub
             End If
 
             'se ha completado solicitud de nuevas altas con exito, se cambia el estado a 5
             Dim id_tipodeestado = 5
 
-            Dim id_estado_solicitud_altabaja = cambiar_estado_solicitud(id_tipodeestado)
+            cambiar_estado_solicitud(id_tipodeestado)
 
             tb_estado.Tag = id_tipodeestado
             tb_estado.Text = consultas_captador.texto_estado(id_tipodeestado)
@@ -320,11 +314,11 @@ Partial Public Class Alta
 
                 ' Once f_eliminar is set, every lookup in this form that filters on f_eliminar IS
                 ' NULL stops finding this authorization row.
-                respuesta_consulta = consultas_captador.ejecutar_update("UPDATE cptcn_altasbajas_solicitud_autorizacion SET e_eliminar = " & _auth_id & ", f_eliminar = Now(), f_ok_autorizacion = Now(), ok_direccion = '0' WHERE id_autorizacion_solicitud_altabaja = " & id_autorizacion_solicitud_altabaja)
+                consultas_captador.ejecutar_update("UPDATE cptcn_altasbajas_solicitud_autorizacion SET e_eliminar = " & _auth_id & ", f_eliminar = Now(), f_ok_autorizacion = Now(), ok_direccion = '0' WHERE id_autorizacion_solicitud_altabaja = " & id_autorizacion_solicitud_altabaja)
 
             End If
 
-            Dim cambiar_estado = cambiar_estado_solicitud(id_tipodeestado)
+            cambiar_estado_solicitud(id_tipodeestado)
 
             tb_estado.Tag = id_tipodeestado
             tb_estado.Text = consultas_captador.texto_estado(id_tipodeestado)
@@ -335,7 +329,7 @@ Partial Public Class Alta
 
 
             ' A revision is created on both the Yes and the No branch of the prompt above.
-            Dim newRevision As Integer = crear_revision(id_solicitud_altabaja)
+            crear_revision(id_solicitud_altabaja)
             MsgBox("Lo siento, su solicitud de nuevas altas no es correcta, se ha generado una revisión. Proceda a modificar los datos y vuelva a tramitarla.")
 
         End If
@@ -351,7 +345,6 @@ Partial Public Class Alta
 
         Dim result As MsgBoxResult
         Dim id_tipodeestado As Integer
-        Dim cambiar_estado As Integer
 
         result = MsgBox(msg, MsgBoxStyle.YesNo)
 
@@ -360,7 +353,7 @@ Partial Public Class Alta
         If result = MsgBoxResult.Yes Then 'la gestoria ha tramitado correctamente la solicitud de nuevas altas, estado pasa a 6
             id_tipodeestado = 6
 
-            cambiar_estado = cambiar_estado_solicitud(id_tipodeestado)
+            cambiar_estado_solicitud(id_tipodeestado)
 
             tb_estado.Tag = id_tipodeestado
             tb_estado.Text = cons.texto_estado(id_tipodeestado)
@@ -389,12 +382,12 @@ Partial Public Class Alta
 
             'la solicitud de nuevas altas pasa a estado 3
             id_tipodeestado = 3
-            cambiar_estado = cambiar_estado_solicitud(id_tipodeestado)
+            cambiar_estado_solicitud(id_tipodeestado)
 
             tb_estado.Tag = id_tipodeestado
             tb_estado.Text = cons.texto_estado(id_tipodeestado)
 
-            Dim newRevision As Integer = crear_revision(id_solicitud_altabaja)
+            crear_revision(id_solicitud_altabaja)
             MsgBox("Lo siento, su solicitud de nuevas altas no es correcta, se ha generado una revisión. Proceda a modificar los datos y vuelva a tramitarla.")
 
         End If
@@ -486,7 +479,6 @@ Partial Public Class Alta
             respuesta = 0
         Else
             Try
-                Dim respuesta_consulta As Integer
                 Dim ultima_revision As String = cons.consulta_string("SELECT id_revision_solicitud_altabaja as revision FROM cptcn_altasbajas_solicitud_revisiones WHERE f_eliminar IS NULL AND id_solicitud_altabaja = " & id_solicitud_altabaja, "revision")
                 Dim id_autorizacion_solicitud_altabaja As String
 
@@ -531,7 +523,7 @@ Partial Public Class Alta
                     ' If no row with an accepted VB is found, nothing is updated, but the code is
                     ' still returned.
                     If id_autorizacion_solicitud_altabaja <> "" Then
-                        respuesta_consulta = cons.ejecutar_update("UPDATE cptcn_altasbajas_solicitud_autorizacion SET f_modificar = Now(), gestor_central = " & _auth_id & ", codigo_direccion = '" & codigo_direccion & "' WHERE id_autorizacion_solicitud_altabaja = " & id_autorizacion_solicitud_altabaja)
+                        cons.ejecutar_update("UPDATE cptcn_altasbajas_solicitud_autorizacion SET f_modificar = Now(), gestor_central = " & _auth_id & ", codigo_direccion = '" & codigo_direccion & "' WHERE id_autorizacion_solicitud_altabaja = " & id_autorizacion_solicitud_altabaja)
                     End If
                     '------FIN: INSERTAR ACEPTADO VB EN BBDD-------
 

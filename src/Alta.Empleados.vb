@@ -3,9 +3,7 @@ Partial Public Class Alta
 
     Private Sub tb_estado_TextChanged(sender As Object, e As EventArgs) Handles tb_estado.TextChanged
 
-        Dim tb_txt As New TextBox
-
-        tb_txt = sender
+        Dim tb_txt As TextBox = sender
 
         ' Matched with Contains against the permissions loaded below.
         Dim permiso_gestor_central As String = "Gestor Central"
@@ -344,9 +342,7 @@ IFNULL(e.grupo_categoria,'')), '}') as cod FROM excel_puestos_solvirel as e WHER
                 End If
             End If
 
-            Dim dt As New DataTable
-
-            dt = datos_alta()
+            Dim dt As DataTable = datos_alta()
 
             Dim resultado_insert_dt As Integer = consultas.insert_tabla(dt, "cptcn_altasbajas_solicitud_datos")
 
@@ -446,7 +442,7 @@ IFNULL(e.grupo_categoria,'')), '}') as cod FROM excel_puestos_solvirel as e WHER
             Exit Sub
         End If
 
-        Dim dt As New DataTable
+        Dim dt As DataTable
 
         ' Updates only when exactly one row is selected. With none or several, nothing happens and
         ' no message is shown.
@@ -657,7 +653,6 @@ WHERE f_eliminar IS NULL AND id_solicitud_altabaja = " & id_solicitud, "revision
         ' runs before the empty-list check.
         Dim id_centro_cotizacion As Integer = tb_id_centro_cotizacion.Text
 
-        Dim resultado_grabacion_sol As Integer
         Dim marcar_tramitar_sol As Boolean = False
 
         If ck_solicitar_sin_autorizacion.Checked Then
@@ -725,13 +720,13 @@ WHERE f_eliminar IS NULL AND id_solicitud_altabaja = " & id_solicitud, "revision
 
             Dim id_auto_sol_alta As String = consultas.consulta_string("SELECT id_autorizacion_solicitud_altabaja FROM cptcn_altasbajas_solicitud_autorizacion WHERE f_eliminar IS NULL AND id_solicitud_altabaja = " & id_solicitud, "id_autorizacion_solicitud_altabaja")
 
-            resultado_grabacion_sol = consultas.ejecutar_update("UPDATE cptcn_altasbajas_solicitud_autorizacion SET e_tramitar = Null, f_eliminar = Null, f_ok_vb = Null, ok_vb = '0' WHERE id_autorizacion_solicitud_altabaja = " & id_auto_sol_alta)
+            consultas.ejecutar_update("UPDATE cptcn_altasbajas_solicitud_autorizacion SET e_tramitar = Null, f_eliminar = Null, f_ok_vb = Null, ok_vb = '0' WHERE id_autorizacion_solicitud_altabaja = " & id_auto_sol_alta)
 
         Else
 
             Dim id_nuevo_estado As Integer = 2
 
-            Dim resultado_cambio As Integer = cambiar_estado_solicitud(id_nuevo_estado)
+            cambiar_estado_solicitud(id_nuevo_estado)
 
             ' The Tag must be set before the Text. Changing Text fires tb_estado_TextChanged,
             ' which reads the state from Tag, so the other order would lay out the buttons for the

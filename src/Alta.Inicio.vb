@@ -102,8 +102,7 @@ Partial Public Class Alta
 
 
         ' CREA CONTROL PARA DOCUMENTOS ADJUNTOS Y SU FUNCIONALIDAD
-        Dim gb_adjuntos As New GroupBox()
-        gb_adjuntos = groupbox_adjuntos()
+        Dim gb_adjuntos As GroupBox = groupbox_adjuntos()
 
         ' Placed at column 3, row 1, spanning five columns of tlp_altas.
         tlp_altas.Controls.Add(gb_adjuntos, 3, 1)
@@ -200,8 +199,7 @@ INNER JOIN centros_cotizacion as cc on cc.id_centro_cotizacion=hc.id_centro_coti
     ' BUSCA DATOS DEL CENTRO DE COTIZACIÓN POR ID
     Sub datos_centros_cotizacion(sender As Object, e As EventArgs)
 
-        Dim tb As New TextBox
-        tb = DirectCast(sender, TextBox)
+        Dim tb As TextBox = DirectCast(sender, TextBox)
 
         Dim c As New ConsultasCaptador(id_asunto_, _auth_id, id_cliente_)
 
@@ -251,8 +249,7 @@ LEFT JOIN cuentas_cotizacion as ccc on ccc.id_cuenta_cotizacion=cc.id_cuenta_cot
     Private Sub ck_tramitar_gestor_central_CheckedChanged(sender As Object, e As EventArgs) Handles ck_tramitar_gestor_central.CheckedChanged
         Dim c As New ConsultasCaptador(id_asunto_, _auth_id, id_cliente_)
 
-        Dim ck As New CheckBox
-        ck = DirectCast(sender, CheckBox)
+        Dim ck As CheckBox = DirectCast(sender, CheckBox)
         Dim tramitar_gestor_central As Boolean = gestionar_por_gestor_central()
         Dim dt_tramitar As New DataTable
 

@@ -13,8 +13,7 @@ Partial Public Class Alta
             ' Only digits may reach the query text; anything else becomes "0". For example,
             ' "(000123)" gives "123", while "(000)" trims to "" and becomes "0".
             If Not Regex.IsMatch(id, "^[0-9]+$") Then id = "0"
-            Dim dt_empleados As New DataTable
-            dt_empleados = con.consulta_datatable("SELECT LPAD(cod_empleado, 6, '0') as cod_empleado, UPPER(CONCAT(apellidos, ', ', nombre)) AS nombre_completo, dni_sf, num_seg_soc, f_nacimiento FROM empleados WHERE cod_empleado = " & id & " LIMIT 1")
+            Dim dt_empleados As DataTable = con.consulta_datatable("SELECT LPAD(cod_empleado, 6, '0') as cod_empleado, UPPER(CONCAT(apellidos, ', ', nombre)) AS nombre_completo, dni_sf, num_seg_soc, f_nacimiento FROM empleados WHERE cod_empleado = " & id & " LIMIT 1")
             If dt_empleados.Rows.Count = 1 Then
                 For Each dr As DataRow In dt_empleados.Rows
                     tb_codigo_empleado.Text = dr.Item("cod_empleado")
@@ -129,7 +128,7 @@ Partial Public Class Alta
 
     Public Function actualizar_solicitud_alta(ByVal cod_empleado As Integer) As DataTable
         Dim con As New ConsultasCaptador(id_asunto_, _auth_id, id_cliente_)
-        Dim dt As New DataTable
+        Dim dt As DataTable
         Dim _cod_empleado As String = ""
         Dim gestor_central = "Gestor Central"
         Dim panel_inicio As New Panel_Inicio
@@ -157,7 +156,7 @@ LEFT JOIN cptcn_altasbajas_tiposdeestados as t on t.id_tipodeestado=e.id_tipodee
     End Function
     Public Function actualizar_empleados_alta(ByVal id_solicitud_altabaja As Integer) As DataTable
         Dim con As New ConsultasCaptador(id_asunto_, _auth_id, id_cliente_)
-        Dim dt As New DataTable
+        Dim dt As DataTable
         Dim documentos_adjuntos As String = con.select_documentos_visibles_altas_bajas("A", 33)
         Dim adjuntos_concat As String = con.group_concat_documentos_visibles_altas_bajas("A", 33)
         ' The user variable is set in the same command so the subquery and the outer WHERE share
@@ -241,8 +240,7 @@ WHERE d.f_eliminar IS NULL AND d.id_solicitud_altabaja = @id_solicitud_altabaja 
         If e.RowIndex < 0 Then Exit Sub
         Dim con As New ConsultasCaptador(id_asunto_, _auth_id, id_cliente_)
         Dim Empleado As New Empleado(id_asunto_, _auth_id, todos_datos)
-        Dim dtg As New DataGridView
-        dtg = sender
+        Dim dtg As DataGridView = sender
         ' These buttons are re-enabled once the request has been reloaded.
         bt_nueva_solicitud.Enabled = False
         bt_eliminar_solicitud.Enabled = False
@@ -252,8 +250,7 @@ WHERE d.f_eliminar IS NULL AND d.id_solicitud_altabaja = @id_solicitud_altabaja 
         ' id 12.
         Dim cod_solicitud As Integer = Integer.Parse(cod_solicitud_aux.Split("-")(0))
 
-        Dim dt As New DataTable
-        dt = con.consulta_datatable("SELECT DISTINCT concat(LPAD(s.id_solicitud_altabaja, 5, '0') , '-', year(s.f_crear)) as codigo, s.f_crear as fecha, e.id_tipodeestado, t.cod_tipodeestado as estado, 
+        Dim dt As DataTable = con.consulta_datatable("SELECT DISTINCT concat(LPAD(s.id_solicitud_altabaja, 5, '0') , '-', year(s.f_crear)) as codigo, s.f_crear as fecha, e.id_tipodeestado, t.cod_tipodeestado as estado, 
 cc.centro_cotizacion, s.id_centro_cotizacion,  UPPER(CONCAT(p.apellidos, ', ', p.nombre)) AS nombre_completo, s.e_crear, MAX(r.revision) as revision FROM cptcn_altasbajas_solicitud as s 
 LEFT JOIN cptcn_altasbajas_solicitud_estados as e on e.id_solicitud_altabaja=s.id_solicitud_altabaja and e.f_eliminar IS NULL
 LEFT JOIN cptcn_altasbajas_solicitud_revisiones as r on r.id_solicitud_altabaja=s.id_solicitud_altabaja and r.f_eliminar IS NULL
@@ -329,12 +326,11 @@ LEFT JOIN cptcn_altasbajas_tiposdeestados as t on t.id_tipodeestado=e.id_tipodee
         ' The list is cleared first so the previous request's recipients don't carry over before
         ' pintar_concopia draws them.
         list_cc.Clear()
-        Dim dt_cc As New DataTable
-        dt_cc = con.consulta_datatable("SELECT cod_email_concopia FROM cptcn_altasbajas_email_concopia WHERE f_eliminar IS NULL AND id_solicitud_altabaja = " & cod_solicitud)
+        Dim dt_cc As DataTable = con.consulta_datatable("SELECT cod_email_concopia FROM cptcn_altasbajas_email_concopia WHERE f_eliminar IS NULL AND id_solicitud_altabaja = " & cod_solicitud)
         For Each drc As DataRow In dt_cc.Rows
             list_cc.Add(drc.Item("cod_email_concopia"))
         Next
-        Dim RES As Integer = pintar_concopia()
+        pintar_concopia()
 
     End Sub
 

@@ -31,8 +31,7 @@ LEFT JOIN cptcn_altasbajas_solicitud_revisiones as r on r.id_revision_solicitud_
 LEFT JOIN empleados as e on e.cod_empleado=d.cod_empleado
 WHERE d.f_eliminar IS NULL AND d.id_solicitud_altabaja = " & id_solicitud_altabaja & " ORDER BY d.cod_empleado DESC, d.f_alta_baja ASC"
 
-            Dim dt As New DataTable
-            dt = consultas_captador.consulta_datatable(consulta)
+            Dim dt As DataTable = consultas_captador.consulta_datatable(consulta)
 
             ' The query result is passed to ArchivosExcel inside a DataSet.
             Dim ds As New DataSet
@@ -58,7 +57,7 @@ WHERE d.f_eliminar IS NULL AND d.id_solicitud_altabaja = " & id_solicitud_altaba
             MsgBox("Excepcion: " & ex.Message)
             ' Single quotes in the query and message become double quotes so they fit inside the
             ' quoted SQL literals of the log insert. _auth_id goes in unquoted.
-            Dim insert_log As Integer = consultas_captador.ejecutar_insert("INSERT INTO cptcn_log (descripcion, ex, e_crear, f_crear) VALUES " & _
+            consultas_captador.ejecutar_insert("INSERT INTO cptcn_log (descripcion, ex, e_crear, f_crear) VALUES " & _
                                       "('" & consulta.Replace("'", """") & "', '" & ex.Message.Replace("'", """") & "', " & _auth_id & ", Now())")
             ' On failure the caller gets "Error - " plus the message instead of a path, so callers
             ' must check that prefix before opening the file.
@@ -91,8 +90,7 @@ WHERE d.f_eliminar IS NULL AND d.id_solicitud_altabaja = " & id_solicitud_altaba
         ' A double-click on the header row gives index -1.
         If e.RowIndex < 0 Then Exit Sub
         Dim consultas_captador As New ConsultasCaptador(id_asunto_, _auth_id, id_cliente_)
-        Dim dtg As New DataGridView
-        dtg = sender
+        Dim dtg As DataGridView = sender
 
         ' IIf evaluates both branches. A DBNull cell becomes "", and any other value is converted
         ' to String.
@@ -135,10 +133,7 @@ WHERE d.id_dato_solicitud_altabaja = @id_dato_solicitud_altabaja", "id_puesto")
 
         ' After the fields are filled, the document buttons are recoloured for the chosen row.
         Dim envio_email As New Enviar_email(id_asunto_, _auth_id, id_cliente_, _permisos_cptcn)
-        Dim resultadoColor As Boolean
-        Dim formulario As New Form
-        formulario = Me.FindForm
-        resultadoColor = envio_email.color_documentos_adjuntos(formulario)
+        envio_email.color_documentos_adjuntos(Me.FindForm)
 
     End Sub
 
@@ -164,8 +159,7 @@ WHERE d.id_dato_solicitud_altabaja = @id_dato_solicitud_altabaja", "id_puesto")
     ''' client width. Otherwise the tooltip is cleared.
     ''' </summary>
     Private Sub lbx_puestos_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lbx_puestos.MouseMove
-        Dim lbx As New ListBox
-        lbx = sender
+        Dim lbx As ListBox = sender
 
 
         Dim punto As New Point(e.X, e.Y)
@@ -197,8 +191,7 @@ WHERE d.id_dato_solicitud_altabaja = @id_dato_solicitud_altabaja", "id_puesto")
 
 
     Private Sub tb_puestos_TextChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        Dim tb As New TextBox
-        tb = sender
+        Dim tb As TextBox = sender
 
         ToolTip1.SetToolTip(tb, tb.Text)
     End Sub
@@ -278,9 +271,8 @@ WHERE d.id_dato_solicitud_altabaja = @id_dato_solicitud_altabaja", "id_puesto")
         Dim fila As Integer = 0
         Dim columna As Integer = 0
         For Each dr In dt.Rows
-            Dim b As New Button()
             'ESTAS 3 LINEAS SON NECESARIAS PARA GRANDES RESOLUCIONES DE PANTALLA
-            b = asuntosTecnicos.crear_cuadro_herramienta(5, dr("id_tipo_fichero"), dr("tipo_fichero"), dr("id_tipo_fichero"), 1)
+            Dim b As Button = asuntosTecnicos.crear_cuadro_herramienta(5, dr("id_tipo_fichero"), dr("tipo_fichero"), dr("id_tipo_fichero"), 1)
             b.Dock = DockStyle.Fill
             ' The menu handler reacts to left clicks only.
             AddHandler b.MouseClick, AddressOf rightbutton_menu_documentos
@@ -303,8 +295,7 @@ WHERE d.id_dato_solicitud_altabaja = @id_dato_solicitud_altabaja", "id_puesto")
 
     Public Sub rightbutton_menu_documentos(sender As Object, e As MouseEventArgs)
         Dim envio_email As New Enviar_email(id_asunto_, _auth_id, id_cliente_, _permisos_cptcn)
-        Dim boton As New Button
-        boton = sender
+        Dim boton As Button = sender
 
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Dim ctm As New ContextMenuStrip()
@@ -431,13 +422,9 @@ WHERE d.id_dato_solicitud_altabaja = @id_dato_solicitud_altabaja", "id_puesto")
     ''' </summary>
     Private Sub subir_documento(sender As ToolStripMenuItem, e As EventArgs)
         Dim envio_email As New Enviar_email(id_asunto_, _auth_id, id_cliente_, _permisos_cptcn)
-        Dim resultado As Boolean
-        Dim boton As New ToolStripMenuItem
-        boton = sender
-        Dim formulario As New Form
-        formulario = Me.FindForm
-        resultado = envio_email.subir_documento(formulario, boton)
-        Dim resultadoColor As Boolean = envio_email.color_documentos_adjuntos(formulario)
+        Dim formulario As Form = Me.FindForm
+        envio_email.subir_documento(formulario, sender)
+        envio_email.color_documentos_adjuntos(formulario)
     End Sub
 
 
@@ -446,13 +433,9 @@ WHERE d.id_dato_solicitud_altabaja = @id_dato_solicitud_altabaja", "id_puesto")
     ''' </summary>
     Private Sub adjuntar_documento(sender As ToolStripMenuItem, e As EventArgs)
         Dim envio_email As New Enviar_email(id_asunto_, _auth_id, id_cliente_, _permisos_cptcn)
-        Dim resultado As Boolean
-        Dim boton As New ToolStripMenuItem
-        boton = sender
-        Dim formulario As New Form
-        formulario = Me.FindForm
-        resultado = envio_email.adjuntar_documento(formulario, boton)
-        Dim resultadoColor As Boolean = envio_email.color_documentos_adjuntos(formulario)
+        Dim formulario As Form = Me.FindForm
+        envio_email.adjuntar_documento(formulario, sender)
+        envio_email.color_documentos_adjuntos(formulario)
     End Sub
 
 
@@ -461,13 +444,9 @@ WHERE d.id_dato_solicitud_altabaja = @id_dato_solicitud_altabaja", "id_puesto")
     ''' </summary>
     Private Sub ver_documento(sender As ToolStripMenuItem, e As EventArgs)
         Dim envio_email As New Enviar_email(id_asunto_, _auth_id, id_cliente_, _permisos_cptcn)
-        Dim resultado As Boolean
-        Dim boton As New ToolStripMenuItem
-        boton = sender
-        Dim formulario As New Form
-        formulario = Me.FindForm
-        resultado = envio_email.ver_documento(formulario, boton)
-        Dim resultadoColor As Boolean = envio_email.color_documentos_adjuntos(formulario)
+        Dim formulario As Form = Me.FindForm
+        envio_email.ver_documento(formulario, sender)
+        envio_email.color_documentos_adjuntos(formulario)
     End Sub
 
 End Class

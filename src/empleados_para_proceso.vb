@@ -74,7 +74,7 @@ Public Class empleados_para_proceso
         If Not Long.TryParse(seleccionado, cod_seleccionado) Then
             Return
         End If
-        Dim datos_emp As New DataTable
+        Dim datos_emp As DataTable
         ' The contract join keeps only a contract in force now, so the state column reflects
         ' today. LPAD gives 42 as "000042" and a post id 7 as "(007)". With several open AAA
         ' incidents the joins give several rows, and LIMIT 1 without ORDER BY keeps any one of
@@ -142,8 +142,7 @@ WHERE e.cod_empleado = " & cod_seleccionado.ToString() & " LIMIT 1")
     End Sub
 
     Private Sub bloquear_incorporacion_a_listado(sender As Object, e As EventArgs)
-        Dim objeto_capaz As New Label
-        objeto_capaz = CType(sender, Label)
+        Dim objeto_capaz As Label = CType(sender, Label)
         If 0 <> objeto_capaz.Text.Length Then
             bt_añadir_a_listado.Enabled = False
             objeto_capaz.Parent.BackColor = Color.Red
@@ -161,22 +160,18 @@ WHERE e.cod_empleado = " & cod_seleccionado.ToString() & " LIMIT 1")
     End Sub
     Function limpiar() As Boolean
         Dim captador As New ConsultasCaptador(id_asunto_, _auth_id, id_cliente_)
-        Dim inputs_limpiar As Boolean = False
         ' recojemos todos los campos de la tabla de incidencias y los limpiamos
         For Each fila_incidencia In captador.ObtenerControles(Of Label)(gb_incidencias)
-            Dim delbl_inc_i As Label = CType(fila_incidencia, Label)
-            delbl_inc_i.Text = ""
+            fila_incidencia.Text = ""
         Next
         ' recojemos todos los campos de la tabla de historial laboral y los limpiamos
         For Each fila_historial In captador.ObtenerControles(Of Label)(gb_historal_laboral)
-            Dim delbl_hist_l As Label = CType(fila_historial, Label)
-            delbl_hist_l.Text = ""
+            fila_historial.Text = ""
         Next
 
         ' recojemos todos los campos de la puntuaciones y lo limpiamos
         For Each fila_puntuaciones In captador.ObtenerControles(Of Label)(gb_puntuaciones)
-            Dim delbl_puntuaciones As Label = CType(fila_puntuaciones, Label)
-            delbl_puntuaciones.Text = ""
+            fila_puntuaciones.Text = ""
         Next
         'limpiar dtgs_procesos seleccion
         Dim bs As New BindingSource
