@@ -32,7 +32,7 @@ Partial Public Class Alta
         Dim envio_email As New Enviar_email(id_asunto_, _auth_id, id_cliente_, _permisos_cptcn)
         Dim id_solicitud_altabaja As Integer = Integer.Parse(tb_codigo.Tag)
         Dim id_solicitud_altabaja_dato As Integer
-        Dim texto_estado As String = bd.consulta_string("SELECT id_tipodeestado FROM cptcn_altasbajas_solicitud_estados WHERE f_eliminar IS NULL AND id_solicitud_altabaja = " & id_solicitud_altabaja, "id_tipodeestado")
+        Dim id_tipodeestado As String = bd.consulta_string("SELECT id_tipodeestado FROM cptcn_altasbajas_solicitud_estados WHERE f_eliminar IS NULL AND id_solicitud_altabaja = " & id_solicitud_altabaja, "id_tipodeestado")
 
         For Each fila As DataGridViewRow In dtg_empleados.SelectedRows
             id_solicitud_altabaja_dato = dtg_empleados.Rows(fila.Index).Cells("id_dato_solicitud_altabaja").Value
@@ -65,10 +65,10 @@ WHERE a.id_solicitud_altabaja = " & id_solicitud_altabaja & " AND a.f_eliminar I
                         Exit Sub
                     End If
 
-                    texto_estado = 7
-                    cambiar_estado_solicitud(texto_estado)
-                    tb_estado.Tag = texto_estado
-                    tb_estado.Text = bd.texto_estado(texto_estado)
+                    id_tipodeestado = 7
+                    cambiar_estado_solicitud(id_tipodeestado)
+                    tb_estado.Tag = id_tipodeestado
+                    tb_estado.Text = bd.texto_estado(id_tipodeestado)
 
                     Dim bs = New BindingSource
                     bs.DataSource = actualizar_solicitud_alta(_auth_id)

@@ -51,7 +51,7 @@ Partial Public Class Alta
 
         ' CARGA DE AYUDA EN SELECCION DE PUESTO
         AddHandler tb_puestos.TextChanged, AddressOf e2.tb_TextChanged
-        AddHandler tb_puestos.MouseMove, AddressOf tb_puestos_TextChanged
+        AddHandler tb_puestos.MouseMove, AddressOf tb_puestos_MouseMove
         AddHandler tb_puestos.Click, AddressOf e2.input_Click
         AddHandler lbx_puestos.KeyUp, AddressOf e2.lista_autocomplete_KeyUp
 

@@ -70,52 +70,50 @@ Partial Public Class Alta
             Exit Sub
         End If
 
-        ' This holds the creating user's delegation id, which is stored as the request's
-        ' id_delegacion.
-        Dim id_fecha = delegacion_empleado(CInt(_auth_id), "id_delegacion")
-        Dim tipo_solicitud = 1
+        Dim id_delegacion = delegacion_empleado(CInt(_auth_id), "id_delegacion")
+        Dim id_tipodeestado = 1
         Dim cc = ""
-        Dim dr2, dr3, dr4 As Integer
+        Dim id_solicitud As Integer
         cc = IIf(tb_id_centro_cotizacion.Text() = "", "", tb_id_centro_cotizacion.Text())
 
         ' Nothing is inserted without a centre. The order matters: the state row and the revision
         ' both take the new request id from the first insert.
         If Not cc = "" Then
 
-            Dim DL As New DataTable 'datalimited
-            DL.Columns.Add("id_delegacion")
-            DL.Columns.Add("id_centro_cotizacion")
-            DL.Columns.Add("tipo")
-            DL.Columns.Add("e_crear")
-            DL.Columns.Add("f_crear")
+            Dim dt_solicitud As New DataTable
+            dt_solicitud.Columns.Add("id_delegacion")
+            dt_solicitud.Columns.Add("id_centro_cotizacion")
+            dt_solicitud.Columns.Add("tipo")
+            dt_solicitud.Columns.Add("e_crear")
+            dt_solicitud.Columns.Add("f_crear")
 
             ' Type "A" marks an alta; the list query filters on s.tipo = 'A'.
-            DL.Rows.Add(id_fecha, cc, "A", _auth_id, Now())
-            dr2 = con.insert_tabla(DL, "cptcn_altasbajas_solicitud")
-            Dim DL2 As New DataTable 'datalimited
-            DL2.Columns.Add("id_solicitud_altabaja")
-            DL2.Columns.Add("id_tipodeestado")
-            DL2.Columns.Add("e_crear")
-            DL2.Columns.Add("f_crear")
+            dt_solicitud.Rows.Add(id_delegacion, cc, "A", _auth_id, Now())
+            id_solicitud = con.insert_tabla(dt_solicitud, "cptcn_altasbajas_solicitud")
+            Dim dt_estado As New DataTable
+            dt_estado.Columns.Add("id_solicitud_altabaja")
+            dt_estado.Columns.Add("id_tipodeestado")
+            dt_estado.Columns.Add("e_crear")
+            dt_estado.Columns.Add("f_crear")
 
-            DL2.Rows.Add(dr2, tipo_solicitud, _auth_id, Now())
-            dr3 = con.insert_tabla(DL2, "cptcn_altasbajas_solicitud_estados")
-            dr4 = crear_revision(dr2)
+            dt_estado.Rows.Add(id_solicitud, id_tipodeestado, _auth_id, Now())
+            con.insert_tabla(dt_estado, "cptcn_altasbajas_solicitud_estados")
+            crear_revision(id_solicitud)
 
             MsgBox("Se ha creado la solicitud de alta correctamente")
             tb_empleado.Text = con.consulta_string("SELECT  UPPER(CONCAT(apellidos, ', ', nombre)) AS nombre_completo FROM empleados WHERE cod_empleado = " & CInt(_auth_id), "nombre_completo")
             tb_delegacion.Text = delegacion_empleado(CInt(_auth_id), "delegacion")
 
             ' The Tag holds the numeric state id and the Text holds its label.
-            tb_estado.Tag = tipo_solicitud
-            tb_estado.Text = con.texto_estado(tipo_solicitud)
+            tb_estado.Tag = id_tipodeestado
+            tb_estado.Text = con.texto_estado(id_tipodeestado)
             dtp_solicitud.Value = Now()
             Dim bs As New BindingSource()
             bs.DataSource = actualizar_solicitud_alta(CInt(_auth_id))
             dtg_solicitudes.DataSource = bs
 
             Dim bs2 As New BindingSource()
-            bs2.DataSource = actualizar_empleados_alta(dr2)
+            bs2.DataSource = actualizar_empleados_alta(id_solicitud)
             dtg_empleados.DataSource = bs2
 
 
@@ -262,7 +260,7 @@ LEFT JOIN cptcn_altasbajas_tiposdeestados as t on t.id_tipodeestado=e.id_tipodee
         Dim nombre As String
         Dim delegacion As String
         Dim estado As String
-        Dim tipo_solicitud As Integer
+        Dim id_tipodeestado As Integer
         ' This starts from the grid value and is replaced by the query value when a row is found.
         Dim fecha As String = dtg.Rows(e.RowIndex).Cells("fecha").Value
         Dim centro_cotizacion As String
@@ -273,7 +271,7 @@ LEFT JOIN cptcn_altasbajas_tiposdeestados as t on t.id_tipodeestado=e.id_tipodee
             creador = dr.Item("e_crear")
             estado = dr.Item("estado")
             fecha = dr.Item("fecha")
-            tipo_solicitud = dr.Item("id_tipodeestado")
+            id_tipodeestado = dr.Item("id_tipodeestado")
             centro_cotizacion = dr.Item("centro_cotizacion")
             id_centro_cotizacion = dr.Item("id_centro_cotizacion")
             ' The displayed code gains the latest revision, for example "00012-… Rev 2", while
@@ -287,7 +285,7 @@ LEFT JOIN cptcn_altasbajas_tiposdeestados as t on t.id_tipodeestado=e.id_tipodee
 
         tb_codigo.Text = cod_solicitud_aux
         tb_codigo.Tag = cod_solicitud
-        tb_estado.Tag = tipo_solicitud
+        tb_estado.Tag = id_tipodeestado
         tb_estado.Text = estado
         dtp_solicitud.Value = fecha
         tb_centro_cotizacion.Text = centro_cotizacion

@@ -190,7 +190,7 @@ WHERE d.id_dato_solicitud_altabaja = @id_dato_solicitud_altabaja", "id_puesto")
     End Sub
 
 
-    Private Sub tb_puestos_TextChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub tb_puestos_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         Dim tb As TextBox = sender
 
         ToolTip1.SetToolTip(tb, tb.Text)
@@ -275,7 +275,7 @@ WHERE d.id_dato_solicitud_altabaja = @id_dato_solicitud_altabaja", "id_puesto")
             Dim b As Button = asuntosTecnicos.crear_cuadro_herramienta(5, dr("id_tipo_fichero"), dr("tipo_fichero"), dr("id_tipo_fichero"), 1)
             b.Dock = DockStyle.Fill
             ' The menu handler reacts to left clicks only.
-            AddHandler b.MouseClick, AddressOf rightbutton_menu_documentos
+            AddHandler b.MouseClick, AddressOf menu_documentos
 
             Dim tt As New ToolTip
             tt.SetToolTip(b, dr("tipo_fichero"))
@@ -293,7 +293,7 @@ WHERE d.id_dato_solicitud_altabaja = @id_dato_solicitud_altabaja", "id_puesto")
     End Function
 
 
-    Public Sub rightbutton_menu_documentos(sender As Object, e As MouseEventArgs)
+    Public Sub menu_documentos(sender As Object, e As MouseEventArgs)
         Dim envio_email As New Enviar_email(id_asunto_, _auth_id, id_cliente_, _permisos_cptcn)
         Dim boton As Button = sender
 
@@ -332,7 +332,7 @@ WHERE d.id_dato_solicitud_altabaja = @id_dato_solicitud_altabaja", "id_puesto")
     End Sub
 
 
-    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmr_actualizar_altas.Tick
+    Private Sub tmr_actualizar_altas_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmr_actualizar_altas.Tick
         ' A new BindingSource replaces the grid data on every tick, which drops earlier row
         ' colours. That is why the highlight is applied again below.
         Dim bs As New BindingSource()

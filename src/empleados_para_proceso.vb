@@ -142,20 +142,20 @@ WHERE e.cod_empleado = " & cod_seleccionado.ToString() & " LIMIT 1")
     End Sub
 
     Private Sub bloquear_incorporacion_a_listado(sender As Object, e As EventArgs)
-        Dim objeto_capaz As Label = CType(sender, Label)
-        If 0 <> objeto_capaz.Text.Length Then
+        Dim lb_marca As Label = CType(sender, Label)
+        If 0 <> lb_marca.Text.Length Then
             bt_añadir_a_listado.Enabled = False
-            objeto_capaz.Parent.BackColor = Color.Red
+            lb_marca.Parent.BackColor = Color.Red
             ' Tag is compared late-bound. An unset Tag counts as 0, so a flag whose Tag was never
             ' set always stays blocked and red.
-            If objeto_capaz.Tag > 0 Then ' si existe la causa de baja definitiva y éesta es levantable dejamos que se pueda añadir al no CUMPLE en el listado.
+            If lb_marca.Tag > 0 Then ' si existe la causa de baja definitiva y éesta es levantable dejamos que se pueda añadir al no CUMPLE en el listado.
                 bt_añadir_a_listado.Enabled = True
-                objeto_capaz.Parent.BackColor = Color.Orange
+                lb_marca.Parent.BackColor = Color.Orange
             End If
         Else
             ' Empty text means no flag. The button is enabled again and the group colour is reset.
             bt_añadir_a_listado.Enabled = True
-            objeto_capaz.Parent.BackColor = SystemColors.Control
+            lb_marca.Parent.BackColor = SystemColors.Control
         End If
     End Sub
     Function limpiar() As Boolean
