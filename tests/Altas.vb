@@ -5,7 +5,7 @@ Public Class Altas
     End Sub
 
     <Fact>
-    Sub A1_abre_con_usuario_listas_botones_de_documentos_y_refresco()
+    Sub abre_con_usuario_listas_botones_de_documentos_y_refresco()
         Dim c As New ConsultasCaptador(0, "200", 0)
         c.ejecutar_update("INSERT INTO cptcn_altasbajas_solicitud (id_centro_cotizacion, tipo, e_crear, f_crear) VALUES (1, 'A', 100, Now()), (2, 'A', 200, Now())")
         en_pantalla(Sub()
@@ -31,7 +31,7 @@ Public Class Altas
     End Sub
 
     <Fact>
-    Sub A2_el_centro_elegido_de_la_lista_rellena_ccc_e_id()
+    Sub el_centro_elegido_de_la_lista_rellena_ccc_e_id()
         en_pantalla(Sub()
                         Dim alta = abrir_alta(100)
                         alta.tb_centro_cotizacion.Text = "sur"
@@ -46,7 +46,7 @@ Public Class Altas
     End Sub
 
     <Fact>
-    Sub A3_nueva_solicitud_con_centro_crea_solicitud_estado_1_y_revision_0()
+    Sub nueva_solicitud_con_centro_crea_solicitud_estado_1_y_revision_0()
         en_pantalla(Sub()
                         Dim alta = abrir_alta(200)
                         nueva_solicitud(alta, "sur")
@@ -63,7 +63,7 @@ Public Class Altas
     End Sub
 
     <Fact>
-    Sub A3_sin_centro_no_crea_nada_y_avisa()
+    Sub sin_centro_no_crea_nada_y_avisa()
         en_pantalla(Sub()
                         Dim alta = abrir_alta(200)
                         Assert.Equal("No ha introducido centro de cotizacion. Proceso cancelado", pulsar(alta.bt_nueva_solicitud).Last)
@@ -72,7 +72,7 @@ Public Class Altas
     End Sub
 
     <Fact>
-    Sub A4_recuperar_solicitud_trae_cabecera_estado_centro_empleados_y_copias()
+    Sub recuperar_solicitud_trae_cabecera_estado_centro_empleados_y_copias()
         en_pantalla(Sub()
                         Dim alta = solicitud_con_empleado(100)
                         alta.tb_concopia.Text = "copia@example.com"
@@ -96,7 +96,7 @@ Public Class Altas
     End Sub
 
     <Fact>
-    Sub A5_empleado_con_codigo_rellena_y_bloquea_sus_datos_y_A6_sin_codigo_los_desbloquea()
+    Sub empleado_con_codigo_rellena_y_bloquea_sus_datos_y_sin_codigo_los_desbloquea()
         en_pantalla(Sub()
                         Dim alta = abrir_alta(100)
                         elegir(alta.tb_buscar_empleado, alta.lbx_buscar_empleado, "obrero dos")
@@ -115,7 +115,7 @@ Public Class Altas
     End Sub
 
     <Fact>
-    Sub A7_anadir_empleado_guarda_la_fila_en_la_solicitud()
+    Sub anadir_empleado_guarda_la_fila_en_la_solicitud()
         en_pantalla(Sub()
                         Dim alta = abrir_alta(200)
                         nueva_solicitud(alta, "sur")
@@ -132,7 +132,7 @@ Public Class Altas
     End Sub
 
     <Fact>
-    Sub A8_editar_una_fila_la_guarda_como_nueva_version()
+    Sub editar_una_fila_la_guarda_como_nueva_version()
         en_pantalla(Sub()
                         bd().ejecutar_update("UPDATE empleados SET f_nacimiento = NULL WHERE cod_empleado = 301")
                         Dim alta = solicitud_con_empleado(200)
@@ -153,7 +153,7 @@ Public Class Altas
     End Sub
 
     <Fact>
-    Sub A9_quitar_una_fila_tras_confirmar()
+    Sub quitar_una_fila_tras_confirmar()
         en_pantalla(Sub()
                         Dim alta = solicitud_con_empleado(200)
                         preparar_empleado(alta, "obrero", "albañil")
@@ -177,7 +177,7 @@ Public Class Altas
     End Sub
 
     <Fact>
-    Sub A10_borrar_solicitud_solo_sin_empleados_y_A11_refrescar_la_lista()
+    Sub borrar_solicitud_solo_sin_empleados_y_refrescar_la_lista()
         en_pantalla(Sub()
                         Dim alta = solicitud_con_empleado(200)
                         nueva_solicitud(alta, "norte")
@@ -216,7 +216,7 @@ Public Class Altas
     End Sub
 
     <Fact>
-    Sub A19_copias_se_anaden_validadas_se_quitan_con_doble_clic_y_quedan_en_la_solicitud()
+    Sub copias_se_anaden_validadas_se_quitan_con_doble_clic_y_quedan_en_la_solicitud()
         en_pantalla(Sub()
                         Dim alta = abrir_alta(200)
                         nueva_solicitud(alta, "sur")
@@ -238,7 +238,7 @@ Public Class Altas
     End Sub
 
     <Fact>
-    Sub A21_tramitar_por_gestor_central_abre_y_cierra_el_periodo()
+    Sub tramitar_por_gestor_central_abre_y_cierra_el_periodo()
         en_pantalla(Sub()
                         Dim alta = abrir_alta(100)
                         alta.ck_tramitar_gestor_central.Checked = True
@@ -252,7 +252,7 @@ Public Class Altas
     End Sub
 
     <Fact>
-    Sub A22_codigos_solo_cuatro_digitos_y_ayuda_de_puestos_largos()
+    Sub codigos_solo_cuatro_digitos_y_ayuda_de_puestos_largos()
         en_pantalla(Sub()
                         Dim alta = abrir_alta(100)
                         For Each caja In {alta.tb_codigo_vb, alta.tb_codigo_autorizacion}

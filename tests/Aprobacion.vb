@@ -23,7 +23,7 @@ Public Class Aprobacion
     End Function
 
     <Fact>
-    Sub A12_solicitar_vb_escribe_la_hoja_guarda_el_codigo_envia_el_correo_y_pasa_a_2()
+    Sub solicitar_vb_escribe_la_hoja_guarda_el_codigo_envia_el_correo_y_pasa_a_2()
         Dim hoja As String = ""
         en_pantalla(Sub()
                         Dim alta = solicitud_con_empleado(200)
@@ -51,7 +51,7 @@ Public Class Aprobacion
     End Sub
 
     <Fact>
-    Sub A12_sin_empleados_se_rechaza_y_sin_autorizacion_marca_la_solicitud_tramitada()
+    Sub sin_empleados_se_rechaza_y_sin_autorizacion_marca_la_solicitud_tramitada()
         en_pantalla(Sub()
                         Dim alta = abrir_alta(200)
                         nueva_solicitud(alta, "sur")
@@ -71,7 +71,7 @@ Public Class Aprobacion
     End Sub
 
     <Fact>
-    Sub A13_codigo_vb_correcto_pasa_a_3_sin_periodo_central_y_a_5_con_el()
+    Sub codigo_vb_correcto_pasa_a_3_sin_periodo_central_y_a_5_con_el()
         en_pantalla(Sub()
                         Dim alta = solicitud_con_empleado(100)
                         hasta_estado_3(alta)
@@ -93,7 +93,7 @@ Public Class Aprobacion
     End Sub
 
     <Fact>
-    Sub A13_codigo_vb_erroneo_vuelve_a_1_con_nueva_revision()
+    Sub codigo_vb_erroneo_vuelve_a_1_con_nueva_revision()
         en_pantalla(Sub()
                         Dim alta = solicitud_con_empleado(200)
                         Assert.Equal({"Lo siento, su solicitud de nuevas altas no es correcta, se ha generado una revisión. Proceda a modificar los datos y vuelva a tramitarla."}, codigo_vb_erroneo(alta))
@@ -105,7 +105,7 @@ Public Class Aprobacion
     End Sub
 
     <Fact>
-    Sub A13_tras_un_codigo_erroneo_vale_el_nuevo_codigo_enviado()
+    Sub tras_un_codigo_erroneo_vale_el_nuevo_codigo_enviado()
         en_pantalla(Sub()
                         Dim alta = solicitud_con_empleado(100)
                         codigo_vb_erroneo(alta)
@@ -119,7 +119,7 @@ Public Class Aprobacion
     End Sub
 
     <Fact>
-    Sub A14_gestor_central_ve_el_codigo_en_estado_2()
+    Sub gestor_central_ve_el_codigo_en_estado_2()
         en_pantalla(Sub()
                         Dim alta = solicitud_con_empleado(100)
                         pulsar(alta.bt_solicitar_vb)
@@ -130,7 +130,7 @@ Public Class Aprobacion
     End Sub
 
     <Fact>
-    Sub A15_solicitar_autorizacion_registra_la_respuesta_de_direccion_y_pasa_a_4()
+    Sub solicitar_autorizacion_registra_la_respuesta_de_direccion_y_pasa_a_4()
         en_pantalla(Sub()
                         Dim alta = solicitud_con_empleado(100)
                         hasta_estado_3(alta)
@@ -148,7 +148,7 @@ Public Class Aprobacion
     End Sub
 
     <Fact>
-    Sub A15_denegada_por_direccion_no_envia_correo()
+    Sub denegada_por_direccion_no_envia_correo()
         en_pantalla(Sub()
                         Dim alta = solicitud_con_empleado(100)
                         hasta_estado_3(alta)
@@ -162,7 +162,7 @@ Public Class Aprobacion
     End Sub
 
     <Fact>
-    Sub A16_codigo_de_autorizacion_correcto_pasa_a_5_y_erroneo_pide_destino()
+    Sub codigo_de_autorizacion_correcto_pasa_a_5_y_erroneo_pide_destino()
         en_pantalla(Sub()
                         Dim alta = solicitud_con_empleado(100)
                         hasta_estado_3(alta)
@@ -184,7 +184,7 @@ Public Class Aprobacion
     End Sub
 
     <Fact>
-    Sub A16_codigo_de_autorizacion_erroneo_y_si_devuelve_a_la_delegacion_en_estado_1()
+    Sub codigo_de_autorizacion_erroneo_y_si_devuelve_a_la_delegacion_en_estado_1()
         en_pantalla(Sub()
                         Dim alta = solicitud_con_empleado(100)
                         hasta_estado_3(alta)
@@ -208,7 +208,7 @@ Public Class Aprobacion
     End Sub
 
     <Fact>
-    Sub A17_tramitada_por_la_gestoria_pasa_a_6_y_si_no_vuelve_a_3_con_revision()
+    Sub tramitada_por_la_gestoria_pasa_a_6_y_si_no_vuelve_a_3_con_revision()
         en_pantalla(Sub()
                         Dim alta = solicitud_con_empleado(100)
                         hasta_estado_5(alta)
@@ -229,7 +229,7 @@ Public Class Aprobacion
     End Sub
 
     <Fact>
-    Sub A18_anular_el_alta_de_un_empleado_avisa_y_pasa_a_7()
+    Sub anular_el_alta_de_un_empleado_avisa_y_pasa_a_7()
         en_pantalla(Sub()
                         Dim gestor = solicitud_con_empleado(100)
                         preparar_empleado(gestor, "obrero", "albañil")

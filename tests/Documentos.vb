@@ -19,7 +19,7 @@ Public Class Documentos
     End Sub
 
     <Fact>
-    Sub A20_subir_adjuntar_ver_y_quitar_el_documento_del_empleado_mostrado()
+    Sub subir_adjuntar_ver_y_quitar_el_documento_del_empleado_mostrado()
         Dim carpeta = Path.Combine(Path.GetTempPath(), "seleccionpersonal-documentos")
         Directory.CreateDirectory(carpeta)
         Dim original = Path.Combine(carpeta, "dni-marta.pdf")

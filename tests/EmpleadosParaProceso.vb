@@ -12,7 +12,7 @@ Public Class EmpleadosParaProceso
     End Function
 
     <Fact>
-    Sub P1_abre_con_la_lista_de_empleados_y_las_marcas_vacias()
+    Sub abre_con_la_lista_de_empleados_y_las_marcas_vacias()
         en_pantalla(Sub()
                         Dim proceso = abrir_proceso()
                         Assert.Equal(6, proceso.todosEmpleados.Count)
@@ -28,7 +28,7 @@ Public Class EmpleadosParaProceso
     End Sub
 
     <Fact>
-    Sub P2_seleccionar_muestra_las_marcas_que_bloquean_o_no_la_incorporacion()
+    Sub seleccionar_muestra_las_marcas_que_bloquean_o_no_la_incorporacion()
         en_pantalla(Sub()
                         Dim proceso = abrir_proceso()
                         seleccionar(proceso, "obrera uno")
@@ -58,7 +58,7 @@ Public Class EmpleadosParaProceso
     End Sub
 
     <Fact>
-    Sub P3_limpiar_y_escribir_de_nuevo_borran_lo_mostrado()
+    Sub limpiar_y_escribir_de_nuevo_borran_lo_mostrado()
         en_pantalla(Sub()
                         Dim proceso = abrir_proceso()
                         seleccionar(proceso, "obrera uno")
@@ -75,7 +75,7 @@ Public Class EmpleadosParaProceso
     End Sub
 
     <Fact>
-    Sub P4_anadir_al_listado_del_proceso_con_cumple_segun_las_marcas()
+    Sub anadir_al_listado_del_proceso_con_cumple_segun_las_marcas()
         en_pantalla(Sub()
                         Dim proceso = abrir_proceso()
                         proceso.orden = 7

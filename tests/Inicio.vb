@@ -5,7 +5,7 @@ Public Class Inicio
     End Sub
 
     <Fact>
-    Sub S1_con_codigo_abre_la_ventana_principal_y_desde_ella_las_dos_pantallas()
+    Sub con_codigo_abre_la_ventana_principal_y_desde_ella_las_dos_pantallas()
         Dim abiertas As New List(Of String)
         en_pantalla(Sub()
                         Dim reloj As New Windows.Forms.Timer With {.Interval = 100}
@@ -25,7 +25,7 @@ Public Class Inicio
     End Sub
 
     <Fact>
-    Sub S1_sin_codigo_numerico_avisa_y_termina()
+    Sub sin_codigo_numerico_avisa_y_termina()
         en_pantalla(Sub()
                         Using avisos As New Avisos
                             SeleccionPersonal.Main({"ana"})
